@@ -65,7 +65,7 @@ Public Class JBForm1
     End Sub
 
     Public Function TXT_NEW_ALLJM(ByVal path As String, ByVal Li As Boolean) As String
-        Dim tEXT As String = "[logo=LCY]www.ledvendor.example[logo=LCY]" & "  " & "[LED_X_NOW]" & LED_X & "[LED_X_NOW]" & "  " & "[LED_Y_NOW]" & LED_Y & "[LED_Y_NOW]"
+        Dim tEXT As String = "[logo=LCY]www.vendor.example[logo=LCY]" & "  " & "[LED_X_NOW]" & LED_X & "[LED_X_NOW]" & "  " & "[LED_Y_NOW]" & LED_Y & "[LED_Y_NOW]"
         Dim JMC As Short = 1
         Dim JMNT As String
         Dim JMS As String
@@ -162,7 +162,7 @@ Public Class JBForm1
 
     Public Function Read_File_P(ByVal path As String) As String
         Dim tLst As New ListBox
-        Dim JMNT As String = "[logo=LCY]www.ledvendor.example[logo=LCY]" & "  " & "[LED_X_NOW]" & LED_X & "[LED_X_NOW]" & "  " & "[LED_Y_NOW]" & LED_Y & "[LED_Y_NOW]"
+        Dim JMNT As String = "[logo=LCY]www.vendor.example[logo=LCY]" & "  " & "[LED_X_NOW]" & LED_X & "[LED_X_NOW]" & "  " & "[LED_Y_NOW]" & LED_Y & "[LED_Y_NOW]"
         Dim tt As String = ""
         Dim JMS As String
         Dim Strline(1) As String

@@ -46,8 +46,8 @@ Partial Class MainForm
     Friend WithEvents PASTE1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DELJM1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NewJM1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ComSP1 As System.IO.Ports.SerialPort
-    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
+    Friend WithEvents ComSP1 As MonoPorts.PolledSerialPort
+    Friend WithEvents SerialPort1 As MonoPorts.PolledSerialPort
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents RTBSave1 As System.Windows.Forms.RichTextBox
     Friend WithEvents JMRTF1 As System.Windows.Forms.RichTextBox

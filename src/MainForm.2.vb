@@ -491,7 +491,7 @@ ErrorA:
             DTNOW = Hex(Val(DTNOW))
         End If
         Hexsj = Hexsj + DTNOW
-        DTNOW = Day(Now)
+        DTNOW = DateAndTime.Day(Now)
         If Val(DTNOW) < 16 Then
             DTNOW = "0" + Hex(Val(DTNOW))
         Else

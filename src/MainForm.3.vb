@@ -145,7 +145,7 @@ Errexit:
     Public Function SAVE_JMDATA() As Short
         Dim Comp_Data_String As String, LED_JM_DAL As Short
         Dim nub_Str As String
-        Comp_Data_String = "[logo=LCY]www.ledsign.example[logo=LCY]" & "  "
+        Comp_Data_String = "[logo=LCY]www.vendor.example[logo=LCY]" & "  "
         Comp_Data_String = Comp_Data_String & "[LED_X_NOW]" & LED_X & "[LED_X_NOW]" & "  "
         Comp_Data_String = Comp_Data_String & "[LED_Y_NOW]" & LED_Y & "[LED_Y_NOW]" & "  "
         LED_JM_DAL = 0

@@ -329,7 +329,7 @@ local_Err:
                     c1c = Hex(Val(c1c))
                 End If
                 Timers = Timers & c1c
-                c1c = CStr(Day(Now))
+                c1c = CStr(DateAndTime.Day(Now))
                 If Val(c1c) < 16 Then
                     c1c = "0" & Hex(Val(c1c))
                 Else
