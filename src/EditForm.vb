@@ -172,6 +172,12 @@ Public Class EditForm
             Close()
             Exit Sub
         End If
+        If Fomr_Chr = "TX" Then
+            ' A text area has one built-in font and one colour for all its text.
+            RichTextBox1.SelectAll()
+            RichTextBox1.SelectionFont = Edit_Font()
+            RichTextBox1.SelectionColor = TDTForm1.Color_Data_TXT_TWD(Color1.SelectedIndex)
+        End If
         Dim JMtext As String = "[FQ00" & LED_FQ_Now_NuB & "]"
         Dim Fields As String = Two(Acont1.SelectedIndex) & Two(TSS1.SelectedIndex) & Two(TSST1.SelectedIndex) & Two(TSB1.SelectedIndex) & "  "
         If Fomr_Chr = "TX" Then

@@ -355,7 +355,7 @@ Errexit:
         WriteINI("System", "SYSCOM", TSCOM.Text, SySpath)
         WriteINI("System", "Media_Type", Media_Type, SySpath)
         ' Smoothing is turned back on only if it was on when the program started.
-        If WZXX_ZCB_Ture <> "0" Then
+        If WZXX_ZCB_Ture <> "0" And WZXX_ZCB_Ture <> "" Then
             SystemParametersInfo(SPI_SETFONTSMOOTHING, True, 0&, SPIF_UPDATEINIFILE)
         End If
         End

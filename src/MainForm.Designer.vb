@@ -126,7 +126,6 @@ Partial Class MainForm
         Me.NewFile1.Name = "NewFile1"
         Me.NewFile1.Size = New System.Drawing.Size(224, 26)
         Me.NewFile1.Text = "新建(&N)"
-        Me.NewFile1.Visible = False
         '
         'OpenFile1
         '

@@ -173,6 +173,8 @@ Module Module1
     ''' </summary>
     Public Function PrintRTF1(ByVal RTB As RichTextBox) As Bitmap
         Dim bm As New Bitmap(RTB.Width, RTB.Height)
+        ' libgdiplus gives a new bitmap no resolution, and the twips below divide by it.
+        If bm.HorizontalResolution = 0 Then bm.SetResolution(96, 96)
         Dim graph1 As Graphics = Graphics.FromImage(bm)
         graph1.Clear(RTB.BackColor)
         Dim rtParam As New FORMATRANGE 'create structure to pass   
@@ -213,6 +215,7 @@ Module Module1
     ''' </summary>
     Public Function PrintRTF1_New(ByVal RTB As RichTextBox, ByVal X As Int16, ByVal Y As Int16) As Bitmap
         Dim bm As New Bitmap(X, Y)
+        If bm.HorizontalResolution = 0 Then bm.SetResolution(96, 96)
         Dim graph1 As Graphics = Graphics.FromImage(bm)
         graph1.Clear(System.Drawing.Color.Black)
         Dim rtParam As New FORMATRANGE 'create structure to pass   
@@ -419,6 +422,9 @@ Module Module1
     ''' </summary>
     Public Function RTF_YL_NEW(ByVal rtf1 As String, ByVal DQ As Int16, ByVal DSH As Int16, ByVal FXX As Int16, _
          ByVal FYY As Int16, ByVal XX1 As Int16, ByVal YY1 As Int16, ByVal BF As Int16) As Bitmap
+        ' Mono's RichTextBox ends every pasted SelectedRtf with a paragraph and then fails on the
+        ' wrapped text in RTF_ZDHH; the preview then stays blank instead of failing.
+        On Error Resume Next
         Dim Ri1 As New System.Windows.Forms.RichTextBox
         Dim Ri2 As New System.Windows.Forms.RichTextBox With {.BackColor = Color.Black}
         Dim Im3 As New Bitmap(FXX, FYY)
@@ -1001,6 +1007,8 @@ L0:         '复位进度条'
     ''' </summary>
     Public Function RTF_YL_Data(ByVal rtf1 As String, ByVal DQ As Int16, ByVal DSH As Int16, ByVal FXX As Int16, _
          ByVal FYY As Int16, ByVal XX1 As Int16, ByVal YY1 As Int16, ByVal DZ As Int16) As String
+        ' As in RTF_YL_NEW: under Mono the wrapping in RTF_ZDHH fails and the area is sent blank.
+        On Error Resume Next
         RTF_YL_Data = ""
         PingShu = 0
         Dim Ri1 As New System.Windows.Forms.RichTextBox

@@ -1,0 +1,60 @@
+Imports System.Reflection
+Imports BRANENEX.Module1
+
+''' <summary>
+''' Steps a user takes in the main window, done through the program's own handlers. Each must be
+''' called on the forms' thread (inside Ui.Run).
+''' </summary>
+Friend Module Program
+    Public Function Forms() As BRANENEX.My.MyProject.MyForms
+        Return BRANENEX.My.MyProject.Forms
+    End Function
+
+    Public Sub StandardMode(ByVal F As BRANENEX.MainForm)
+        F.TBEZ1.PerformClick()
+        F.FPanel1.Controls.Clear()
+        JM_Chang_Ture = False
+    End Sub
+
+    Public Sub FunctionMode(ByVal F As BRANENEX.MainForm)
+        F.TBFZ1.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' New program with the layout radio button Layout (Ra1 is one area over the whole panel);
+    ''' returns its row.
+    ''' </summary>
+    Public Function NewProgram(ByVal F As BRANENEX.MainForm, Optional ByVal Layout As String = "Ra1") As Panel
+        F.NewJM2.PerformClick()
+        CType(Forms.FXForm.Controls.Find(Layout, True)(0), RadioButton).PerformClick()
+        Do While Forms.FXForm.Visible
+            Forms.FXForm.Button2.PerformClick()
+        Loop
+        Return F.FPanel1.Controls(F.FPanel1.Controls.Count - 1)
+    End Function
+
+    ''' <summary>
+    ''' Right-clicks area N of Row, which selects it and opens the area menu (CTR1).
+    ''' </summary>
+    Public Sub AreaMenu(ByVal F As BRANENEX.MainForm, ByVal Row As Panel, ByVal N As Integer)
+        Dim Handler As MethodInfo = GetType(BRANENEX.MainForm).GetMethod("Pli_MouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Handler.Invoke(F, New Object() {Row.Controls("Pli" & N), New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0)})
+        F.CTR1.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Double-clicks area N of Row: a left press and a click, twice, which opens its editor.
+    ''' </summary>
+    Public Sub AreaDoubleClick(ByVal F As BRANENEX.MainForm, ByVal Row As Panel, ByVal N As Integer)
+        Dim Down As MethodInfo = GetType(BRANENEX.MainForm).GetMethod("Pli_MouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim Click As MethodInfo = GetType(BRANENEX.MainForm).GetMethod("Pli_Click", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For i As Integer = 1 To 2
+            Down.Invoke(F, New Object() {Row.Controls("Pli" & N), New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+            Click.Invoke(F, New Object() {Row.Controls("Pli" & N), EventArgs.Empty})
+        Next
+    End Sub
+
+    Public Function Record(ByVal Row As Panel, ByVal N As Integer) As String
+        Return Find_Chr_Datas(Row.Controls("JMRTF").Text, "[FQ00" & N & "]")
+    End Function
+End Module
