@@ -54,6 +54,30 @@ Friend Module Program
         Next
     End Sub
 
+    ''' <summary>
+    ''' Function mode with exactly the screens Ids in the database, each with no programs, and the
+    ''' first one selected.
+    ''' </summary>
+    Public Sub Screens(ByVal F As BRANENEX.MainForm, ByVal ParamArray Ids As Integer())
+        FunctionMode(F)
+        JM_Chang_Ture = False
+        MDB_Delete("")
+        F.Ri1.Text = ""
+        For Each Id As Integer In Ids
+            MDB_AddNew(ID_Str(Id))
+        Next
+        FillListBox("Select * from LEDDATA", True)
+        F.TrV1.SelectedNode = F.TrV1.Nodes(0)
+    End Sub
+
+    Public Function Listed(ByVal F As BRANENEX.MainForm) As String
+        Dim Names As New List(Of String)
+        For Each Node As TreeNode In F.TrV1.Nodes
+            Names.Add(Node.Text)
+        Next
+        Return String.Join(",", Names)
+    End Function
+
     Public Function Record(ByVal Row As Panel, ByVal N As Integer) As String
         Return Find_Chr_Datas(Row.Controls("JMRTF").Text, "[FQ00" & N & "]")
     End Function

@@ -1,0 +1,74 @@
+Imports System.IO
+Imports BRANENEX.Module1
+
+<Collection("Program")>
+Public Class StorageTests
+    <Fact>
+    Public Sub MledFile_SavedProgramsComeBackOnOpen()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   StandardMode(F)
+                   NewProgram(F)
+                   NewProgram(F, "Ra2")
+                   Dim Saved As String = Path.Combine(Path.GetTempPath(), "storage-test.MLED")
+                   File.WriteAllText(Saved, "")
+                   WriteINI("System", "JMGFile_path", Saved, SySpath)
+                   F.SaveFile1.PerformClick()
+
+                   F.FPanel1.Controls.Clear()
+                   Dim Opened As String = NEW_DataFile
+                   NEW_DataFile = Saved
+                   F.Win_ini(False)
+                   NEW_DataFile = Opened
+                   Assert.Equal(2, F.FPanel1.Controls.Count)
+                   Assert.StartsWith("1011", F.FPanel1.Controls(0).Controls("JMRTF").Text)
+                   Assert.StartsWith("2021", F.FPanel1.Controls(1).Controls("JMRTF").Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScreenRow_KeepsItsProgramsAcrossSelection()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   Screens(F, 1, 2)
+                   NewProgram(F)
+                   F.TrV1.SelectedNode = F.TrV1.Nodes(1)
+                   Assert.Equal(0, F.FPanel1.Controls.Count)
+                   F.TrV1.SelectedNode = F.TrV1.Nodes(0)
+                   Assert.Equal(1, F.FPanel1.Controls.Count)
+                   FillListBox("Select * from LEDDATA where LEDID='001'", False)
+                   Assert.Contains("[JM-NEW1]1011", F.Ri1.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedScreen_IsGoneFromTheList()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   Screens(F, 1, 2, 3)
+                   MDB_Delete("002")
+                   FillListBox("Select * from LEDDATA", True)
+                   Assert.Equal("1.LED,3.LED", Listed(F))
+                   MDB_Delete("")
+                   FillListBox("Select * from LEDDATA", True)
+                   Assert.Equal("1.LED", Listed(F))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScreenWithoutRow_LoadsNothingAndIsNotWritten()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   Screens(F, 1)
+                   F.Ri1.Text = "something"
+                   FillListBox("Select * from LEDDATA where LEDID='777'", False)
+                   Assert.Equal("", F.Ri1.Text)
+                   JM_Chang_Ture = True
+                   F.Ri1.Text = "programs"
+                   MDB_Chang("777")
+                   JM_Chang_Ture = False
+                   FillListBox("Select * from LEDDATA", True)
+                   Assert.Equal("1.LED", Listed(F))
+               End Sub)
+    End Sub
+End Class
