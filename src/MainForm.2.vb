@@ -180,7 +180,7 @@ errdo:
             ' DataReceived runs off the UI thread, so the reply is handled on the form thread.
             ' Dispatch happens only when the collected hex text is exactly COM_Longs characters
             ' long.
-            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadA), SerialPort1.BytesToRead)
+            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadA), SerialPort1.BytesToRead, EventArgs.Empty)
         End If
     End Sub
     Public Sub ONMLoadA(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -252,7 +252,6 @@ errdo:
                             TrV1.Nodes(Send_All_ID - 1).ImageIndex = 5
                             '发送时间指令
                             Timer3.Enabled = True
-                            If SerialPort1.IsOpen Then SerialPort1.Close()
                         Else
                             Dim xs As Integer
                             For xs = Send_JM_FQ_Now + 1 To Send_JM_FQS '发送指令内容标准码帧

@@ -107,7 +107,7 @@ errexit:
         ' BeginInvoke moves it to the UI thread, because this event runs on a serial-port thread.
         If strDataS.Length = 40 Then
             Me.BeginInvoke(New System.EventHandler(AddressOf ONMLoadB), _
-            New Object() {ComSP1.BytesToRead})
+            New Object() {ComSP1.BytesToRead, EventArgs.Empty})
 
         End If
 Errexit:

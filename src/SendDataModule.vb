@@ -314,17 +314,17 @@ Module SendDataModule
         Else
             Fdata = 1
         End If
-        If C = Color.Red Then '1是红色
+        If C.ToArgb = Color.Red.ToArgb Then '1是红色
             src = "1"
-        ElseIf C = Color.Lime Then '2是绿色
+        ElseIf C.ToArgb = Color.Lime.ToArgb Then '2是绿色
             src = "2"
-        ElseIf C = Color.Yellow Then '3是黄色
+        ElseIf C.ToArgb = Color.Yellow.ToArgb Then '3是黄色
             src = "3"
-        ElseIf C = Color.Blue Then '4是蓝色
+        ElseIf C.ToArgb = Color.Blue.ToArgb Then '4是蓝色
             src = "4"
-        ElseIf C = Color.Fuchsia Then '5是紫色
+        ElseIf C.ToArgb = Color.Fuchsia.ToArgb Then '5是紫色
             src = "5"
-        ElseIf C = Color.Cyan Or C = Color.Aqua Then '6是青色
+        ElseIf C.ToArgb = Color.Cyan.ToArgb Or C.ToArgb = Color.Aqua.ToArgb Then '6是青色
             src = "6"
         Else
             src = "7" '7是白色
@@ -542,7 +542,7 @@ Module SendDataModule
             ZkData = Find_Chr_Datas(JMDATA, "[Tim-Data]")
             If ZkData <> "" Then
                 value = "02"
-                value += "0" + Hex(Val(Mid(JMDATA, 6, 2)))
+                value += IntToHex4or2(Val(Mid(JMDATA, 6, 2)), 2)
                 value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Tim-CNFONT]"))
                 value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Tim-ENFONT]"))
                 value += "0" + Mid(ZkData, 1, 1)
@@ -563,7 +563,7 @@ Module SendDataModule
                 ZkData = Find_Chr_Datas(JMDATA, "[Dat-Data]")
                 If ZkData <> "" Then
                     value = "03"
-                    value += "0" + Hex(Val(Mid(JMDATA, 6, 2)))
+                    value += IntToHex4or2(Val(Mid(JMDATA, 6, 2)), 2)
                     value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Dat-CNFONT]"))
                     value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Dat-ENFONT]"))
                     value += "0" + Mid(ZkData, 1, 1)
@@ -583,7 +583,7 @@ Module SendDataModule
                     ZkData = Find_Chr_Datas(JMDATA, "[TMP-Data]")
                     If ZkData <> "" Then
                         value = "04"
-                        value += "0" + Hex(Val(Mid(JMDATA, 6, 2)))
+                        value += IntToHex4or2(Val(Mid(JMDATA, 6, 2)), 2)
                         ZKNODATA = 1
                         ZKNODATA = ZKNODATA << 2
                         ZKNODATA = ZKNODATA Or Val(Mid(ZkData, 1, 1))
@@ -841,7 +841,7 @@ Module SendDataModule
                 value += "0" & FQ                         '帧序号
                 value += "01"                                 '时间类型
                 value += "02"                                 '时间类型
-                value += "0" + Hex(Val(Mid(JMDATA, 6, 2)))                                    '包序号低位
+                value += IntToHex4or2(Val(Mid(JMDATA, 6, 2)), 2)                                    '包序号低位
                 value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Tim-CNFONT]"))
                 value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Tim-ENFONT]"))
                 value += "0" + Mid(ZkData, 1, 1)
@@ -864,7 +864,7 @@ Module SendDataModule
                     value += "0" & FQ                         '帧序号
                     value += "01"                                 '时间类型
                     value += "03"                                 '时间类型
-                    value += "0" + Hex(Val(Mid(JMDATA, 6, 2)))                                    '包序号低位
+                    value += IntToHex4or2(Val(Mid(JMDATA, 6, 2)), 2)                                    '包序号低位
                     value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Dat-CNFONT]"))
                     value += "0" & TD_Font(Find_Chr_Datas(ZkData, "[Dat-ENFONT]"))
                     value += "0" + Mid(ZkData, 1, 1)
@@ -887,7 +887,7 @@ Module SendDataModule
                         value += "0" & FQ                         '帧序号
                         value += "01"                                 '时间类型
                         value += "04"                                 '时间类型
-                        value += "0" + Hex(Val(Mid(JMDATA, 6, 2)))                                    '包序号低位
+                        value += IntToHex4or2(Val(Mid(JMDATA, 6, 2)), 2)                                    '包序号低位
                         ZKNODATA = 1
                         ZKNODATA = ZKNODATA << 2
                         ZKNODATA = ZKNODATA Or Val(Mid(ZkData, 1, 1))

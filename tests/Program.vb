@@ -78,6 +78,18 @@ Friend Module Program
         Return String.Join(",", Names)
     End Function
 
+    ''' <summary>
+    ''' New one-area program whose area holds Text in the board's red 16x16 font.
+    ''' </summary>
+    Public Function TextProgram(ByVal F As BRANENEX.MainForm, ByVal Text As String) As Panel
+        Dim Row As Panel = NewProgram(F)
+        AreaMenu(F, Row, 1)
+        F.TxtTool.PerformClick()
+        Forms.EditForm.RichTextBox1.Text = Text
+        Forms.EditForm.Button1.PerformClick()
+        Return Row
+    End Function
+
     Public Function Record(ByVal Row As Panel, ByVal N As Integer) As String
         Return Find_Chr_Datas(Row.Controls("JMRTF").Text, "[FQ00" & N & "]")
     End Function

@@ -37,12 +37,21 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' What the main window showed right after its start, before any test changed it.
+    ''' </summary>
+    Public Started As String
+
+    ''' <summary>
     ''' The main form, created and shown once, as the program's start creates it.
     ''' </summary>
     Public Function Main() As BRANENEX.MainForm
         Return Run(Function()
                        Dim F As BRANENEX.MainForm = BRANENEX.My.MyProject.Forms.MainForm
-                       If Not F.Visible Then F.Show()
+                       If Not F.Visible Then
+                           F.Show()
+                           Started = String.Join("|", BRANENEX.Module1.Softwold_Type, F.TBEZ1.Checked, F.P485.Visible, F.Type1.Text,
+                                                 F.FileTool.Text, F.FindLEDTool.Text, F.LTOOLS1.Checked, F.FPanel1.Controls.Count)
+                       End If
                        Return F
                    End Function)
     End Function
