@@ -242,7 +242,7 @@ Partial Class EditForm
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(520, 59)
+        Me.Label7.Location = New System.Drawing.Point(490, 59)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Frame:"
         '
@@ -250,10 +250,10 @@ Partial Class EditForm
         '
         Me.TSB1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.TSB1.FormattingEnabled = True
-        Me.TSB1.Location = New System.Drawing.Point(570, 56)
+        Me.TSB1.Location = New System.Drawing.Point(545, 56)
         Me.TSB1.MaxDropDownItems = 12
         Me.TSB1.Name = "TSB1"
-        Me.TSB1.Size = New System.Drawing.Size(90, 23)
+        Me.TSB1.Size = New System.Drawing.Size(80, 23)
         Me.TSB1.TabIndex = 9
         '
         'RadD1
@@ -285,13 +285,13 @@ Partial Class EditForm
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(400, 93)
+        Me.Label8.Location = New System.Drawing.Point(390, 93)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "X/Y:"
         '
         'XPdata1
         '
-        Me.XPdata1.Location = New System.Drawing.Point(450, 90)
+        Me.XPdata1.Location = New System.Drawing.Point(480, 90)
         Me.XPdata1.Maximum = New Decimal(New Integer() {100, 0, 0, 0})
         Me.XPdata1.Minimum = New Decimal(New Integer() {100, 0, 0, -2147483648})
         Me.XPdata1.Name = "XPdata1"
@@ -300,7 +300,7 @@ Partial Class EditForm
         '
         'YPdata1
         '
-        Me.YPdata1.Location = New System.Drawing.Point(520, 90)
+        Me.YPdata1.Location = New System.Drawing.Point(550, 90)
         Me.YPdata1.Maximum = New Decimal(New Integer() {100, 0, 0, 0})
         Me.YPdata1.Minimum = New Decimal(New Integer() {100, 0, 0, -2147483648})
         Me.YPdata1.Name = "YPdata1"
