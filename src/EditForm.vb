@@ -135,7 +135,7 @@ Public Class EditForm
         BTSB1.CheckedChanged, ITSB1.CheckedChanged, UTSB1.CheckedChanged
         If WDini_Ture = False Then Exit Sub
         Dim SS As Integer = RichTextBox1.SelectionStart, SL As Integer = RichTextBox1.SelectionLength
-        If SL = 0 Then RichTextBox1.SelectAll()
+        If SL = 0 Then RichTextBox1.Select(0, RichTextBox1.TextLength)
         RichTextBox1.SelectionFont = Edit_Font()
         RichTextBox1.SelectionColor = TDTForm1.Color_Data_TXT_TWD(Color1.SelectedIndex)
         RichTextBox1.Select(SS, SL)
@@ -148,7 +148,7 @@ Public Class EditForm
         RTSB1.Checked = sender Is RTSB1
         If WDini_Ture = False Then Exit Sub
         Dim SS As Integer = RichTextBox1.SelectionStart, SL As Integer = RichTextBox1.SelectionLength
-        RichTextBox1.SelectAll()
+        RichTextBox1.Select(0, RichTextBox1.TextLength)
         RichTextBox1.SelectionAlignment = New HorizontalAlignment() {HorizontalAlignment.Left, HorizontalAlignment.Center, HorizontalAlignment.Right}(DQ())
         RichTextBox1.Select(SS, SL)
         Edit_YL()
@@ -174,7 +174,7 @@ Public Class EditForm
         End If
         If Fomr_Chr = "TX" Then
             ' A text area has one built-in font and one colour for all its text.
-            RichTextBox1.SelectAll()
+            RichTextBox1.Select(0, RichTextBox1.TextLength)
             RichTextBox1.SelectionFont = Edit_Font()
             RichTextBox1.SelectionColor = TDTForm1.Color_Data_TXT_TWD(Color1.SelectedIndex)
         End If

@@ -46,14 +46,14 @@ Partial Class MainForm
     Friend WithEvents PASTE1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DELJM1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NewJM1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ComSP1 As MonoPorts.PolledSerialPort
-    Friend WithEvents SerialPort1 As MonoPorts.PolledSerialPort
+    Friend WithEvents ComSP1 As MonoStandIns.PolledSerialPort
+    Friend WithEvents SerialPort1 As MonoStandIns.PolledSerialPort
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents RTBSave1 As System.Windows.Forms.RichTextBox
     Friend WithEvents JMRTF1 As System.Windows.Forms.RichTextBox
     Friend WithEvents None1 As System.Windows.Forms.PictureBox
     Friend WithEvents UPSend1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Ri1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents Ri1 As MonoStandIns.RtfRichTextBox
     Friend WithEvents P485 As System.Windows.Forms.Panel
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents Panel7 As System.Windows.Forms.Panel

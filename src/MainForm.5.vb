@@ -89,11 +89,11 @@ Partial Public Class MainForm
                                 ' The first argument picks the kind of display: 1 for time, 2 for
                                 ' date and 3 for temperature. The date style takes two characters,
                                 ' while time and temperature take one.
-                                Pst.Image = TDTForm1.TWD_YL(1, Psx, Psy, Val(Mid(fst, 2, 1)), Find_Chr_Datas(fst, "[Tim-FONT]"), Val(Mid(fst, 1, 1)), 0)
+                                Pst.Image = TDTForm1.TWD_YL(1, Psx, Psy, Val(Mid(fst, 2, 1)), Find_Chr_Datas(fst, "[Tim-ENFONT]"), Val(Mid(fst, 1, 1)), 0)
                             Else
                                 fst = Find_Chr_Datas(CD, "[Dat-Data]")
                                 If fst <> "" Then
-                                    Pst.Image = TDTForm1.TWD_YL(2, Psx, Psy, Val(Mid(fst, 2, 2)), Find_Chr_Datas(fst, "[Dat-FONT]"), Val(Mid(fst, 1, 1)), 0)
+                                    Pst.Image = TDTForm1.TWD_YL(2, Psx, Psy, Val(Mid(fst, 2, 2)), Find_Chr_Datas(fst, "[Dat-ENFONT]"), Val(Mid(fst, 1, 1)), 0)
                                 Else
                                     fst = Find_Chr_Datas(CD, "[TMP-Data]")
                                     If fst <> "" Then

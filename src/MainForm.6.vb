@@ -306,13 +306,13 @@ Partial Public Class MainForm
                 Else
                     Tsk = Find_Chr_Datas(Cs, "[Tim-Data]")
                     If Tsk <> "" Then
-                        PicB.Image = TDTForm1.TWD_YL(1, XP, YP, Val(Mid(Tsk, 2, 1)), Find_Chr_Datas(Tsk, "[Tim-FONT]"), Val(Mid(Tsk, 1, 1)), 0)
+                        PicB.Image = TDTForm1.TWD_YL(1, XP, YP, Val(Mid(Tsk, 2, 1)), Find_Chr_Datas(Tsk, "[Tim-ENFONT]"), Val(Mid(Tsk, 1, 1)), 0)
                     Else
                         Tsk = Find_Chr_Datas(Cs, "[Dat-Data]")
                         If Tsk <> "" Then
                             ' The date reads a two-digit format code, while time and temperature
                             ' read one digit.
-                            PicB.Image = TDTForm1.TWD_YL(2, XP, YP, Val(Mid(Tsk, 2, 2)), Find_Chr_Datas(Tsk, "[Dat-FONT]"), Val(Mid(Tsk, 1, 1)), 0)
+                            PicB.Image = TDTForm1.TWD_YL(2, XP, YP, Val(Mid(Tsk, 2, 2)), Find_Chr_Datas(Tsk, "[Dat-ENFONT]"), Val(Mid(Tsk, 1, 1)), 0)
                         Else
                             Tsk = Find_Chr_Datas(Cs, "[TMP-Data]")
                             If Tsk <> "" Then

@@ -66,11 +66,11 @@ Partial Public Class MainForm
                                     ' The first argument picks the item kind: 1 for time, 2 for
                                     ' date and 3 for temperature. Date reads two digits for its
                                     ' style, while time and temperature read one.
-                                    Pli_Control.Image = TDTForm1.TWD_YL(1, Pli_w, Pli_h, Val(Mid(FQ_Char, 2, 1)), Find_Chr_Datas(FQ_Char, "[Tim-FONT]"), Val(Mid(FQ_Char, 1, 1)), 0)
+                                    Pli_Control.Image = TDTForm1.TWD_YL(1, Pli_w, Pli_h, Val(Mid(FQ_Char, 2, 1)), Find_Chr_Datas(FQ_Char, "[Tim-ENFONT]"), Val(Mid(FQ_Char, 1, 1)), 0)
                                 Else
                                     FQ_Char = Find_Chr_Datas(Loead_Char, "[Dat-Data]")
                                     If FQ_Char <> "" Then
-                                        Pli_Control.Image = TDTForm1.TWD_YL(2, Pli_w, Pli_h, Val(Mid(FQ_Char, 2, 2)), Find_Chr_Datas(FQ_Char, "[Dat-FONT]"), Val(Mid(FQ_Char, 1, 1)), 0)
+                                        Pli_Control.Image = TDTForm1.TWD_YL(2, Pli_w, Pli_h, Val(Mid(FQ_Char, 2, 2)), Find_Chr_Datas(FQ_Char, "[Dat-ENFONT]"), Val(Mid(FQ_Char, 1, 1)), 0)
                                     Else
                                         FQ_Char = Find_Chr_Datas(Loead_Char, "[TMP-Data]")
                                         If FQ_Char <> "" Then

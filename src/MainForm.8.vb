@@ -152,7 +152,7 @@ Partial Public Class MainForm
                                     FQ_TWDATA = ""
                                     If FQ_TW_Data <> "" Then
                                         PingShu = 1
-                                        FQ_TWDATA = TDT_Font_ZY(Find_Chr_Datas(FQ_TW_Data, "[Tim-FONT]"))
+                                        FQ_TWDATA = TDT_Font_ZY(Find_Chr_Datas(FQ_TW_Data, "[Tim-ENFONT]"))
                                         FQ_TWDATA = FQ_TWDATA & "0" & Hex(Mid(FQ_TW_Data, 1, 1))
                                         FQ_TWDATA = FQ_TWDATA & "0101"
                                         FQ_TWDATA = FQ_TWDATA & "0" & Hex(Mid(FQ_TW_Data, 2, 1))
@@ -162,7 +162,7 @@ Partial Public Class MainForm
                                         FQ_TW_Data = Find_Chr_Datas(FQ_Src_File, "[Dat-Data]")
                                         If FQ_TW_Data <> "" Then
                                             PingShu = 1
-                                            FQ_TWDATA = TDT_Font_ZY(Find_Chr_Datas(FQ_TW_Data, "[Dat-FONT]"))
+                                            FQ_TWDATA = TDT_Font_ZY(Find_Chr_Datas(FQ_TW_Data, "[Dat-ENFONT]"))
                                             FQ_TWDATA = FQ_TWDATA & "0" & Hex(Mid(FQ_TW_Data, 1, 1))
                                             FQ_TWDATA = FQ_TWDATA & "0101"
                                             Dim FQ_Date_Str As String = Mid(FQ_TW_Data, 2, 2)

@@ -90,7 +90,7 @@ Public Class TXTPCLForm1
 
     Public Function TxT_chang_Save(ByVal color1 As System.Drawing.Color, ByVal FontX As System.Drawing.Font) As Short
         Dim GRPJChr As New RichTextBox
-        Dim TJMB_Datas_RTF As New RichTextBox
+        Dim TJMB_Datas_RTF As New MonoStandIns.RtfRichTextBox
         Dim SAVE_FILE As String
 
         Dim FQ As String
@@ -130,7 +130,7 @@ Public Class TXTPCLForm1
 
 
                             GRPJChr.Rtf = Find_Chr_Datas(FQ, "[TXTDATA]")
-                            GRPJChr.SelectAll()
+                            GRPJChr.Select(0, GRPJChr.TextLength)
 
                             GRPJChr.SelectionColor = color1
                             GRPJChr.SelectionFont = FontX

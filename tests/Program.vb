@@ -90,6 +90,23 @@ Friend Module Program
         Return Row
     End Function
 
+    ''' <summary>
+    ''' Answers the next message box that the program shows, as a user clicking Answer would.
+    ''' </summary>
+    Public Sub AnswerMessageBox(ByVal Answer As DialogResult)
+        Dim Clock As New Timer With {.Interval = 100}
+        AddHandler Clock.Tick, Sub()
+                                   For Each Open As Form In Application.OpenForms
+                                       If Open.GetType().Name.Contains("MessageBox") Then
+                                           Clock.Stop()
+                                           Open.DialogResult = Answer
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        Clock.Start()
+    End Sub
+
     Public Function Record(ByVal Row As Panel, ByVal N As Integer) As String
         Return Find_Chr_Datas(Row.Controls("JMRTF").Text, "[FQ00" & N & "]")
     End Function

@@ -8,7 +8,7 @@ Public Class StorageTests
         Dim F As BRANENEX.MainForm = Ui.Main()
         Ui.Run(Sub()
                    StandardMode(F)
-                   NewProgram(F)
+                   TextProgram(F, "AB 12")
                    NewProgram(F, "Ra2")
                    Dim Saved As String = Path.Combine(Path.GetTempPath(), "storage-test.MLED")
                    File.WriteAllText(Saved, "")
@@ -23,6 +23,8 @@ Public Class StorageTests
                    Assert.Equal(2, F.FPanel1.Controls.Count)
                    Assert.StartsWith("1011", F.FPanel1.Controls(0).Controls("JMRTF").Text)
                    Assert.StartsWith("2021", F.FPanel1.Controls(1).Controls("JMRTF").Text)
+                   Dim Rich As New RichTextBox With {.Rtf = Find_Chr_Datas(Record(F.FPanel1.Controls(0), 1), "[TXTDATA]")}
+                   Assert.Equal("AB 12", Rich.Text.TrimEnd())
                End Sub)
     End Sub
 
@@ -46,10 +48,13 @@ Public Class StorageTests
         Dim F As BRANENEX.MainForm = Ui.Main()
         Ui.Run(Sub()
                    Screens(F, 1, 2, 3)
-                   MDB_Delete("002")
+                   F.TrV1.SelectedNode = F.TrV1.Nodes(1)
+                   AnswerMessageBox(DialogResult.Yes)
+                   F.Del1.PerformClick()
                    FillListBox("Select * from LEDDATA", True)
                    Assert.Equal("1.LED,3.LED", Listed(F))
-                   MDB_Delete("")
+                   AnswerMessageBox(DialogResult.Yes)
+                   F.QingKOng1.PerformClick()
                    FillListBox("Select * from LEDDATA", True)
                    Assert.Equal("1.LED", Listed(F))
                End Sub)

@@ -4,7 +4,7 @@
 Imports System.IO.Ports
 Imports System.Threading
 
-Namespace Global.MonoPorts
+Namespace Global.MonoStandIns
     Public Class PolledSerialPort
         Inherits SerialPort
 
