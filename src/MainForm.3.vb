@@ -167,6 +167,8 @@ Errexit:
     '取系统语言
     Public Function GetOsType() As String
         Dim strTmp As String
+        ' Where kernel32 is not to be had (Mono), the locale is unknown and English is taken.
+        On Error Resume Next
         strTmp = Hex(GetSystemDefaultLCID)
         ' The locale ID is compared in hex: 804 is Simplified Chinese, and 404 and C04 are
         ' Traditional Chinese. Every other locale gets English. The returned text is also the

@@ -231,7 +231,6 @@ Partial Class MainForm
         Me.LTOOLS4.Name = "LTOOLS4"
         Me.LTOOLS4.Size = New System.Drawing.Size(201, 26)
         Me.LTOOLS4.Text = "Korean"
-        Me.LTOOLS4.Visible = False
         '
         'HelpTool
         '
@@ -487,7 +486,6 @@ Partial Class MainForm
         Me.WRTF1.Name = "WRTF1"
         Me.WRTF1.Size = New System.Drawing.Size(144, 26)
         Me.WRTF1.Text = "添加图文"
-        Me.WRTF1.Visible = False
         '
         'TimeTool
         '
@@ -509,7 +507,6 @@ Partial Class MainForm
         Me.THTool.Name = "THTool"
         Me.THTool.Size = New System.Drawing.Size(144, 26)
         Me.THTool.Text = "添加温度"
-        Me.THTool.Visible = False
         '
         'DelTool4
         '
