@@ -15,7 +15,10 @@ Public Class StorageTests
                    WriteINI("System", "JMGFile_path", Saved, SySpath)
                    F.SaveFile1.PerformClick()
 
-                   F.FPanel1.Controls.Clear()
+                   AnswerMessageBox(DialogResult.Yes)
+                   F.NewFile1.PerformClick()
+                   Assert.Equal(0, F.FPanel1.Controls.Count)
+                   Assert.Equal("", GetINI("System", "JMGFile_path", SySpath))
                    Dim Opened As String = NEW_DataFile
                    NEW_DataFile = Saved
                    F.Win_ini(False)
@@ -25,6 +28,33 @@ Public Class StorageTests
                    Assert.StartsWith("2021", F.FPanel1.Controls(1).Controls("JMRTF").Text)
                    Dim Rich As New RichTextBox With {.Rtf = Find_Chr_Datas(Record(F.FPanel1.Controls(0), 1), "[TXTDATA]")}
                    Assert.Equal("AB 12", Rich.Text.TrimEnd())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PanelType_SwitchesSizeAndKeepsEachTypesPrograms()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   StandardMode(F)
+                   F.TS_MODE24.PerformClick()
+                   Assert.Equal("U24", Media_Type)
+                   Assert.Equal("U2480RGB", F.Type1.Text)
+                   Assert.EndsWith("DataB.MLED", NEW_DataFile)
+                   Dim Before As Integer = F.FPanel1.Controls.Count
+                   Assert.Equal("80", Find_Chr_Datas(NewProgram(F).Controls("JMRTF").Text, "[FQSX1]"))
+                   F.TS_MODE16.PerformClick()
+                   Assert.Equal(64, LED_X)
+                   Assert.EndsWith("DataA.MLED", NEW_DataFile)
+                   F.TS_MODE24.PerformClick()
+                   Assert.Equal(Before + 1, F.FPanel1.Controls.Count)
+                   F.TS_MODE16.PerformClick()
+
+                   Screens(F, 1, 2)
+                   F.TS_MODE24.PerformClick()
+                   Assert.EndsWith("MsDataB.mdb;", NEW_DatabasePath)
+                   Assert.DoesNotContain("2.LED", Listed(F))
+                   F.TS_MODE16.PerformClick()
+                   Assert.Equal("1.LED,2.LED", Listed(F))
                End Sub)
     End Sub
 
