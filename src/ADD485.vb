@@ -19,17 +19,12 @@ Public Class ADD485
 
     ''' <summary>
     ''' Adds every screen from NU1 to NU2 that is not listed yet, as Add1_Click adds one: only 1 to
-    ''' 999, as Add1_Click's limit allows. Pending edits of the selected screen are saved first, as
-    ''' TrV1_AfterSelect saves them, and the last screen added is then selected.
+    ''' 999, as Add1_Click's limit allows. Pending edits of the selected screen are saved first
+    ''' (JM_Save), and the last screen added is then selected.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim LastNode As TreeNode = Nothing
-        If NEW_ID_char <> "" And JM_Chang_Ture = True Then
-            MainForm.SAVE_JMDATA()
-            MainForm.Ri1.Text = Replace(MainForm.Ri1.Text, "'", "#[")
-            MDB_Chang(NEW_ID_char)
-            JM_Chang_Ture = False
-        End If
+        JM_Save()
         For N As Integer = NU1.Value To Math.Min(NU2.Value, 999)
             Dim Listed As Boolean = False
             For Each Node As TreeNode In MainForm.TrV1.Nodes
