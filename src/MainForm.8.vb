@@ -556,11 +556,13 @@ Partial Public Class MainForm
                 MDB_Delete(Select_LED_ID)
                 TrV1.Nodes.Remove(TrV1.SelectedNode)
             Else
+                MDB_Delete(NEW_ID_char)
                 TrV1.Nodes.Clear()
                 TrV1.Nodes.Add("1.LED")
                 TrV1.Nodes(0).EnsureVisible()
                 TrV1.Nodes(0).SelectedImageIndex = 0
                 TrV1.Nodes(0).ToolTipText = "LED"
+                TrV1.SelectedNode = TrV1.Nodes.Item(0)
                 MDB_AddNew(NEW_ID_char)
             End If
             TrV1.SelectedNode = TrV1.Nodes.Item(0)

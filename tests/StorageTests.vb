@@ -91,6 +91,24 @@ Public Class StorageTests
     End Sub
 
     <Fact>
+    Public Sub DeletedLastScreen_LeavesOneEmptyRowForScreenOne()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   Screens(F, 1, 2)
+                   AnswerMessageBox(DialogResult.Yes)
+                   F.Del1.PerformClick()
+                   NewProgram(F)
+                   AnswerMessageBox(DialogResult.Yes)
+                   F.Del1.PerformClick()
+                   Assert.Equal("1.LED", Listed(F))
+                   FillListBox("Select * from LEDDATA", True)
+                   Assert.Equal("1.LED", Listed(F))
+                   FillListBox("Select * from LEDDATA where LEDID='001'", False)
+                   Assert.Equal("", F.Ri1.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ScreenWithoutRow_LoadsNothingAndIsNotWritten()
         Dim F As BRANENEX.MainForm = Ui.Main()
         Ui.Run(Sub()
