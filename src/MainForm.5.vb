@@ -40,6 +40,7 @@ Partial Public Class MainForm
             ' and the new panel then receives that same text.
             ADD_JM(True, True)
             NEW_Panel.Controls("JMRTF").Text = Fs
+            JM_Chang_Ture = True
             Dim CB1 As CheckBox
             CB1 = NEW_Panel.Controls("SendTure")
             If Val(Mid(Fs, 4, 1)) = 1 Then

@@ -183,6 +183,7 @@ Partial Public Class MainForm
 
                 ' The zone record is saved as empty, and then its preview picture is blanked.
                 LED_NEW_RTF_JM.Text = Save_Find_Chr_Datas("[FQ00" & LED_FQ_Now_NuB & "]", "", True)
+                JM_Chang_Ture = True
 
                 sTSk = "Pli" & LED_FQ_Now_NuB
 

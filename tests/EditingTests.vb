@@ -22,8 +22,10 @@ Public Class EditingTests
                    Assert.Equal(1, F.FPanel1.Controls.Count)
                    Handler(F, "Pane_Click", First)
                    F.COPY2.PerformClick()
+                   JM_Chang_Ture = False
                    F.PASTE2.PerformClick()
                    Assert.Equal(2, F.FPanel1.Controls.Count)
+                   Assert.True(JM_Chang_Ture)
                    Dim Second As Control = F.FPanel1.Controls(1)
                    Assert.Equal(Data(First), Data(Second))
                    Assert.Equal("2.", Second.Controls("NB").Text)
@@ -102,9 +104,11 @@ Public Class EditingTests
                    Assert.Equal("14", Mid(Frame, 13, 2))
 
                    AreaMenu(F, Row, 1)
+                   JM_Chang_Ture = False
                    AnswerMessageBox(DialogResult.Yes)
                    F.DelTool4.PerformClick()
                    Assert.Equal("", Record(Row, 1))
+                   Assert.True(JM_Chang_Ture)
                    Assert.Equal(DateRecord, Record(Row, 2))
                End Sub)
     End Sub
