@@ -412,6 +412,8 @@ Public Class TDTForm1
         ' Blank 260x50 frame, so the preview at the end of Load has an image even if no change
         ' handler rendered one.
         TWD_JMYL = New Bitmap(260, 50)
+        ' The lists below follow the height of the selected area, as its program record holds it.
+        LED_FQ_Size(LED_FQ_Now_NuB - 1).Height = Val(Find_Chr_Datas(LED_NEW_RTF_JM.Text, "[FQSY" & LED_FQ_Now_NuB & "]"))
         Call Font_Add(False)
         YL_ini_Ture = False
 

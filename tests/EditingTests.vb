@@ -114,6 +114,25 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub TimeArea_OpensWithItsFormatAfterAShorterRowIsBuilt()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   StandardMode(F)
+                   Dim Row As Panel = NewProgram(F)
+                   AreaMenu(F, Row, 1)
+                   F.TimeTool.PerformClick()
+                   Forms.TDTForm1.TDWCom1.SelectedIndex = 5
+                   Forms.TDTForm1.Button4.PerformClick()
+                   Dim Saved As String = Record(Row, 1)
+                   NewProgram(F, "Ra5")
+                   AreaDoubleClick(F, Row, 1)
+                   Assert.Equal("06:26 下午", Forms.TDTForm1.TDWCom1.Text)
+                   Forms.TDTForm1.Button4.PerformClick()
+                   Assert.Equal(Saved, Record(Row, 1))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TxtImport_MakesProgramsFromLinesOrChunks()
         Dim F As BRANENEX.MainForm = Ui.Main()
         Dim Source As String = Path.Combine(Path.GetTempPath(), "import-test.txt")
