@@ -54,7 +54,7 @@ Partial Class EditForm
         Me.XPdata1 = New System.Windows.Forms.NumericUpDown
         Me.YPdata1 = New System.Windows.Forms.NumericUpDown
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
-        Me.RichTextBox1 = New System.Windows.Forms.RichTextBox
+        Me.RichTextBox1 = New MonoStandIns.RtfRichTextBox
         Me.Ric2 = New System.Windows.Forms.RichTextBox
         Me.RTYL1 = New System.Windows.Forms.RichTextBox
         Me.Button1 = New System.Windows.Forms.Button
@@ -446,7 +446,7 @@ Partial Class EditForm
     Friend WithEvents XPdata1 As System.Windows.Forms.NumericUpDown
     Friend WithEvents YPdata1 As System.Windows.Forms.NumericUpDown
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents RichTextBox1 As MonoStandIns.RtfRichTextBox
     Friend WithEvents Ric2 As System.Windows.Forms.RichTextBox
     Friend WithEvents RTYL1 As System.Windows.Forms.RichTextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button

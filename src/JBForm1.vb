@@ -111,7 +111,7 @@ Public Class JBForm1
 
     Public Function TXT_NEW_DTJM(ByVal Txt As String) As String
         Dim myFont As Font
-        Dim rich As New System.Windows.Forms.RichTextBox
+        Dim rich As New MonoStandIns.RtfRichTextBox
         rich.Text = Txt
         ' All text is selected so the font, colour and alignment set below cover the whole text
         ' that goes into Rtf.

@@ -422,8 +422,9 @@ Module Module1
     ''' </summary>
     Public Function RTF_YL_NEW(ByVal rtf1 As String, ByVal DQ As Int16, ByVal DSH As Int16, ByVal FXX As Int16, _
          ByVal FYY As Int16, ByVal XX1 As Int16, ByVal YY1 As Int16, ByVal BF As Int16) As Bitmap
-        ' Mono's RichTextBox ends every pasted SelectedRtf with a paragraph and then fails on the
-        ' wrapped text in RTF_ZDHH; the preview then stays blank instead of failing.
+        ' Under Mono, RTF_ZDHH fails on a text that ends with a line break (removing the last
+        ' break) or holds an empty line (Mono selects that break as no text); the preview then
+        ' stays blank instead of failing.
         On Error Resume Next
         Dim Ri1 As New System.Windows.Forms.RichTextBox
         Dim Ri2 As New System.Windows.Forms.RichTextBox With {.BackColor = Color.Black}
@@ -1007,7 +1008,7 @@ L0:         '复位进度条'
     ''' </summary>
     Public Function RTF_YL_Data(ByVal rtf1 As String, ByVal DQ As Int16, ByVal DSH As Int16, ByVal FXX As Int16, _
          ByVal FYY As Int16, ByVal XX1 As Int16, ByVal YY1 As Int16, ByVal DZ As Int16) As String
-        ' As in RTF_YL_NEW: under Mono the wrapping in RTF_ZDHH fails and the area is sent blank.
+        ' As in RTF_YL_NEW: under Mono such texts fail in RTF_ZDHH and the area is sent blank.
         On Error Resume Next
         RTF_YL_Data = ""
         PingShu = 0

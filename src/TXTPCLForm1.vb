@@ -89,7 +89,7 @@ Public Class TXTPCLForm1
 
 
     Public Function TxT_chang_Save(ByVal color1 As System.Drawing.Color, ByVal FontX As System.Drawing.Font) As Short
-        Dim GRPJChr As New RichTextBox
+        Dim GRPJChr As New MonoStandIns.RtfRichTextBox
         Dim TJMB_Datas_RTF As New MonoStandIns.RtfRichTextBox
         Dim SAVE_FILE As String
 

@@ -53,6 +53,24 @@ Public Class EditFormTests
     End Sub
 
     <Fact>
+    Public Sub TextArea_KeepsWideCharactersAndLinesWhenReopened()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   StandardMode(F)
+                   Dim Text As String = "AB你好" & vbLf & "line2"
+                   Dim Row As Panel = TextProgram(F, Text)
+                   For Reopen As Integer = 1 To 2
+                       AreaDoubleClick(F, Row, 1)
+                       Forms.EditForm.Button1.PerformClick()
+                   Next
+                   Dim Rich As New RichTextBox With {.Rtf = Find_Chr_Datas(Record(Row, 1), "[TXTDATA]")}
+                   Assert.Equal(Text, Rich.Text)
+                   ' The text frame's character count follows its 19 header bytes.
+                   Assert.Equal("0A", Mid(BRANENEX.SendDataModule.COM_ZK_Datas(0, Record(Row, 1)), 39, 2))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RichTextArea_WritesFontSizeStyleAndReopens()
         Dim F As BRANENEX.MainForm = Ui.Main()
         Ui.Run(Sub()
