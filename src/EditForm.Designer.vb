@@ -242,7 +242,7 @@ Partial Class EditForm
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(490, 59)
+        Me.Label7.Location = New System.Drawing.Point(516, 59)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Frame:"
         '
@@ -250,10 +250,10 @@ Partial Class EditForm
         '
         Me.TSB1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.TSB1.FormattingEnabled = True
-        Me.TSB1.Location = New System.Drawing.Point(545, 56)
+        Me.TSB1.Location = New System.Drawing.Point(565, 56)
         Me.TSB1.MaxDropDownItems = 12
         Me.TSB1.Name = "TSB1"
-        Me.TSB1.Size = New System.Drawing.Size(80, 23)
+        Me.TSB1.Size = New System.Drawing.Size(65, 23)
         Me.TSB1.TabIndex = 9
         '
         'RadD1
@@ -337,6 +337,8 @@ Partial Class EditForm
         '
         'RichTextBox1
         '
+        Me.RichTextBox1.BackColor = System.Drawing.Color.Black
+        Me.RichTextBox1.ForeColor = System.Drawing.Color.White
         Me.RichTextBox1.Location = New System.Drawing.Point(12, 276)
         Me.RichTextBox1.Name = "RichTextBox1"
         Me.RichTextBox1.Size = New System.Drawing.Size(636, 110)
