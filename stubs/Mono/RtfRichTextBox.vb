@@ -21,20 +21,26 @@ Namespace Global.MonoStandIns
                         Dim Escape As String = "\'" & Hex(AscW(C))
                         Dim Found As Integer = Mono.IndexOf(Escape, At, StringComparison.OrdinalIgnoreCase)
                         If Found >= 0 Then
-                            Out.Append(Mono, At, Found - At).Append("\u" & CShort(AscW(C) - If(AscW(C) > 32767, 65536, 0)) & "?")
+                            Out.Append(Mono, At, Found - At).Append(UnicodeEscape(C))
                             At = Found + Escape.Length
                         End If
                     End If
                 Next
-                Out.Append(Mono, At, Mono.Length - At)
-                Dim Last As Integer = Out.ToString().LastIndexOf("\par" & vbLf & "}")
-                If Last >= 0 Then Out.Remove(Last, 4)
-                Return Out.ToString()
+                Dim Result As String = Out.Append(Mono, At, Mono.Length - At).ToString()
+                Dim Last As Integer = Result.LastIndexOf("\par" & vbLf & "}")
+                Return If(Last >= 0, Result.Remove(Last, 4), Result)
             End Get
             Set(ByVal Value As String)
                 MyBase.Rtf = Value
             End Set
         End Property
+
+        ''' <summary>
+        ''' RTF's escape for a character above 127: "\u", its code as a signed 16-bit number, "?".
+        ''' </summary>
+        Private Shared Function UnicodeEscape(ByVal C As Char) As String
+            Return "\u" & CShort(AscW(C) - If(AscW(C) > 32767, 65536, 0)) & "?"
+        End Function
 
         Public Shadows Sub SaveFile(ByVal Path As String)
             Dim Rtf As New StringBuilder("{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0\fs18 ")
@@ -44,7 +50,7 @@ Namespace Global.MonoStandIns
                     Case ControlChars.Lf : Rtf.Append("\par" & vbCrLf)
                     Case ControlChars.Cr
                     Case Else
-                        If AscW(C) < 128 Then Rtf.Append(C) Else Rtf.Append("\u" & CShort(AscW(C) - If(AscW(C) > 32767, 65536, 0)) & "?")
+                        If AscW(C) < 128 Then Rtf.Append(C) Else Rtf.Append(UnicodeEscape(C))
                 End Select
             Next
             IO.File.WriteAllText(Path, Rtf.Append("\par" & vbCrLf & "}").ToString(), Encoding.ASCII)
