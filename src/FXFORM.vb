@@ -1,11 +1,13 @@
 Public Class FXForm
     Dim WinD_char As String = ""
+    Dim WinD_OK As Boolean = False
     ''' <summary>
-    ''' Only "OK" and "STOK" change the project. On "STOK" each zone n (1-based) is written under
-    ''' [FQSXn], [FQSYn], [FQLXn] and [FQLYn]. MainForm is re-enabled on every close path, Cancel
-    ''' included.
+    ''' Only "OK" and "STOK", confirmed with Button2 (WinD_OK), change the project. On "STOK" each
+    ''' zone n (1-based) is written under [FQSXn], [FQSYn], [FQLXn] and [FQLYn]. MainForm is
+    ''' re-enabled on every close path, Cancel and the close box included.
     ''' </summary>
     Private Sub FXForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If Not WinD_OK Then WinD_char = ""
         If WinD_char = "OK" Then
             LED_FQ_Type = FQ_New
             MainForm.ADD_JM(False, True)
@@ -105,7 +107,7 @@ Public Class FXForm
         ' The old preview is removed before ADD_YL adds a new one, so Pi1 holds one preview at a
         ' time.
         If Not YLP.Name = "" Then
-            Pi1.Controls.Remove(YLP)
+            YLP.Dispose()
         End If
         Pan1.Visible = False
         ' Pan2 takes Pan1's place, so step 2 shows in the same spot as step 1.
@@ -130,8 +132,9 @@ Public Class FXForm
             TraX.Enabled = True
         Else
         End If
-        ' Checking Radi1 runs Radi1_CheckedChanged, which loads zone 1 into the spinners, but only
-        ' if Radi1 was not already checked.
+        ' Checking Radi1 runs Radi1_CheckedChanged, which loads zone 1 into the spinners. It is
+        ' cleared first, so this also happens when Radi1 was still checked from an earlier step 2.
+        Radi1.Checked = False
         Radi1.Checked = True
         FS_ini = True
     End Function
@@ -160,6 +163,7 @@ Public Class FXForm
                 LED_FQ_WZ(i) = FQ_WZ(i)
             Next
             JM_Chang_Ture = True
+            WinD_OK = True
             Me.Close()
         Else
             FQ_ini_New()
@@ -396,8 +400,7 @@ Public Class FXForm
 
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' Only "OK" is cleared. A "STOK" state set by FQ_ini_Load survives Cancel, so the close
-        ' handler still writes the zone keys.
+        ' Cancel never sets WinD_OK, so the close handler changes nothing, "STOK" included.
         If WinD_char = "OK" Then
             WinD_char = ""
         End If
@@ -514,7 +517,7 @@ Public Class FXForm
             ' The preview is rebuilt after every change so the coloured boxes follow the new
             ' sizes.
             If Not YLP.Name = "" Then
-                Pi1.Controls.Remove(YLP)
+                YLP.Dispose()
             End If
             ADD_YL()
         End If
@@ -649,7 +652,7 @@ Public Class FXForm
                 FQ_WZ(3).X = FQ_Size(0).Width
             End If
             If Not YLP.Name = "" Then
-                Pi1.Controls.Remove(YLP)
+                YLP.Dispose()
             End If
 
             ADD_YL()
@@ -659,9 +662,9 @@ Public Class FXForm
     ''' <summary>
     ''' FS_ini is cleared first so that loading this zone's size into TraX and TraY does not run the
     ''' ValueChanged handlers and rebuild the layout from half-set values. The maxima are raised to
-    ''' LED_X + 4 and LED_Y + 4 before Value is set, because NumericUpDown throws when Value is
-    ''' outside Minimum and Maximum, and the previous zone's limits may be smaller than this zone's
-    ''' size.
+    ''' LED_X + 4 and LED_Y + 4 and the minima lowered to 0 before Value is set, because
+    ''' NumericUpDown throws when Value is outside Minimum and Maximum, and the previous zone's
+    ''' limits may not fit this zone's size.
     ''' </summary>
     Private Sub Radi1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radi1.CheckedChanged, Radi2.CheckedChanged, Radi4.CheckedChanged, Radi3.CheckedChanged
         Dim OB As RadioButton = sender
@@ -669,6 +672,8 @@ Public Class FXForm
             FS_ini = False
             TraX.Maximum = LED_X + 4
             TraY.Maximum = LED_Y + 4
+            TraX.Minimum = 0
+            TraY.Minimum = 0
             ' The zone index comes from the control name, so "Radi3" gives 2. The four radio
             ' buttons must keep these names.
             Dim i As Short = Val(Replace(OB.Name, "Radi", "")) - 1
@@ -679,7 +684,7 @@ Public Class FXForm
             FQ_Ed(i + 1)
             FS_ini = True
             If Not YLP.Name = "" Then
-                Pi1.Controls.Remove(YLP)
+                YLP.Dispose()
             End If
 
             ADD_YL()
@@ -717,9 +722,9 @@ Public Class FXForm
             TraY.Maximum = LED_Y - 16
         ElseIf FQ_New = 6 Then
             If kl = 1 Then
-                TraX.Maximum = FQ_Size(1).Height + FQ_Size(0).Height - 16
+                TraY.Maximum = FQ_Size(1).Height + FQ_Size(0).Height - 16
             Else
-                TraX.Maximum = FQ_Size(1).Height + FQ_Size(2).Height - 16
+                TraY.Maximum = FQ_Size(1).Height + FQ_Size(2).Height - 16
             End If
         ElseIf FQ_New = 7 Then
             Dim Wm As Short
@@ -730,7 +735,7 @@ Public Class FXForm
             Else
                 Wm = FQ_Size(2).Height + FQ_Size(3).Height
             End If
-            TraX.Maximum = Wm - 16
+            TraY.Maximum = Wm - 16
         ElseIf FQ_New = 8 Then
             If kl = 1 Then
                 TraX.Maximum = LED_X - 16

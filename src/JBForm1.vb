@@ -103,7 +103,7 @@ Public Class JBForm1
                 End If
             Loop
             sr.Close()
-            tEXT &= "[LED_JM_Longs]" & JMC & "[LED_JM_Longs]"
+            tEXT &= "[LED_JM_Longs]" & JMC - 1 & "[LED_JM_Longs]"
         ElseIf JMS = ".rtf" Or JMS = ".RTF" Then
         End If
         Return tEXT
@@ -157,6 +157,8 @@ Public Class JBForm1
         tEXT &= "[TXTDATA]" & rich.Rtf & "[TXTDATA]" & "  "
         tEXT &= "[ZK-TXT]" & "  "
         tEXT &= "[FQ001]" & "  "
+        myFont.Dispose()
+        rich.Dispose()
         Return tEXT
     End Function
 
@@ -223,15 +225,16 @@ Public Class JBForm1
             For ts = 0 To tLst.Items.Count - 1
                 tmp = tLst.Items(ts).ToString
                 ' In two-row mode consecutive chunks are joined into one segment, and ts is
-                ' advanced so the second chunk is not used again.
+                ' advanced so the second chunk is not used again; segment ts \ 2 + 1 then numbers
+                ' the segments 1, 2, 3.
                 If Not ts + 1 > tLst.Items.Count - 1 Then
                     tmp = tmp & vbNewLine & tLst.Items(ts + 1).ToString
                     ts = ts + 1
                 End If
-                If ts + 1 < 1000 Then
-                    JMNT &= "[JM-NEW" & ts + 1 & "]"
+                If ts \ 2 + 1 < 1000 Then
+                    JMNT &= "[JM-NEW" & ts \ 2 + 1 & "]"
                     JMNT &= TXT_NEW_DTJM(tmp)
-                    JMNT &= "[JM-NEW" & ts + 1 & "]"
+                    JMNT &= "[JM-NEW" & ts \ 2 + 1 & "]"
                     JMNT &= vbNewLine
                 Else
                     ' Pushing ts past the end stops the loop once 999 segments are reached.
@@ -250,7 +253,9 @@ Public Class JBForm1
                 End If
             Next
         End If
-        JMNT &= "[LED_JM_Longs]" & tLst.Items.Count & "[LED_JM_Longs]"
+        ' The count is the number of segments written: two chunks make one in two-row mode, and at
+        ' most 999 are written.
+        JMNT &= "[LED_JM_Longs]" & Math.Min(If(CheckBox1.Checked, (tLst.Items.Count + 1) \ 2, tLst.Items.Count), 999) & "[LED_JM_Longs]"
 jmk:
         Return JMNT
     End Function

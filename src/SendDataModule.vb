@@ -659,12 +659,14 @@ Module SendDataModule
 
     ''' <summary>
     ''' For each controller in TrV1, loads its programs, builds them and writes them to
-    ''' Path_@LCYLED\CALDERIA&lt;ID&gt;\. Returns True if any controller had programs to send.
+    ''' Path_@LCYLED\CALDERIA&lt;ID&gt;\. Returns True if any controller had programs to send and
+    ''' every file was written.
     ''' </summary>
     Public Function U_Save_JMDATA_ID_All(ByVal Path As String, ByVal Timers As String) As Boolean
         Dim NowPath As String
         Dim ZZBZ As Int16
         Dim A As Boolean
+        Dim Write_Ture As Boolean = True
         ZZBZ = 0
         Dim i As Int16
         U_Save_JMDATA_ID_All = False
@@ -690,11 +692,13 @@ Module SendDataModule
                 If ZZBZ = 0 Then Directory.CreateDirectory(Path & "_@LCYLED")
                 NowPath = Path & "_@LCYLED\" & "CALDERIA" & NEW_ID_char
                 Directory.CreateDirectory(NowPath)
-                USBForm1.WriteFiletoUSB(NowPath + "\", Timers)
+                If Not USBForm1.WriteFiletoUSB(NowPath + "\", Timers) Then Write_Ture = False
             End If
         Next i
         ' Leaves the last controller selected. This line needs at least one node in the tree.
         MainForm.TrV1.SelectedNode = MainForm.TrV1.Nodes(MainForm.TrV1.Nodes.Count - 1)
+        ' A file that could not be written makes the whole export a failure.
+        If Not Write_Ture Then U_Save_JMDATA_ID_All = False
     End Function
 
     ''' <summary>

@@ -409,8 +409,7 @@ Public Class TDTForm1
         Me.Left = MainForm.Left + (MainForm.Width - Me.Width) / 2
         PictureBox1.Top = (GB1.Height - PictureBox1.Height) / 2 + 5
         PictureBox1.Left = (GB1.Width - PictureBox1.Width) / 2
-        ' Blank 260x50 frame, so the preview at the end of Load has an image even if no change
-        ' handler rendered one.
+        ' Blank 260x50 frame until the end of Load renders the first preview.
         TWD_JMYL = New Bitmap(260, 50)
         ' The lists below follow the height of the selected area, as its program record holds it.
         LED_FQ_Size(LED_FQ_Now_NuB - 1).Height = Val(Find_Chr_Datas(LED_NEW_RTF_JM.Text, "[FQSY" & LED_FQ_Now_NuB & "]"))
@@ -433,8 +432,9 @@ Public Class TDTForm1
         End If
 
         ' YL_ini_Ture stays False while the format and colour are chosen, so the change handlers
-        ' skip rendering on half-filled lists. It becomes True just before the font is set, so the
-        ' Font1 change renders the first preview with format and colour already in place.
+        ' skip rendering on half-filled lists. It becomes True just before the font is set; the
+        ' first preview is rendered at the end of Load, because a font that is already selected
+        ' raises no change.
         If TDTata_Type = 1 Then
             Icon = My.Resources.Timer
             Me.Text = GetINI("Botext", "CTRTEXT3", LanguageFile)
@@ -534,6 +534,7 @@ Public Class TDTForm1
         End If
 
         YL_ini_Ture = True
+        TWD_YL(TDTata_Type, 260, 50, TDWCom1.SelectedIndex, Font1.Text, Color1.SelectedIndex, 1)
         PictureBox1.Image = Pli_Color_New(TWD_JMYL, Color1.SelectedIndex)
         Form2_ini()
 

@@ -84,7 +84,8 @@ Public Class TXTPCLForm1
             Dim LSC_datas As String = RichTextBox1.SelectedText '取指定位置字符进行运算.
             RichTextBox1.SelectedText = SaveChr
         End If
-        Return RichTextBox1.Text
+        Save_Find_Chr_LSDatas = RichTextBox1.Text
+        RichTextBox1.Dispose()
     End Function
 
 

@@ -117,7 +117,7 @@ Public Class USBForm1
     Dim USBPD As Boolean = False
     Public Shared Function WriteFile(ByVal pReadByte() As Byte, ByVal fileName As String) As Boolean
         ' FileMode.Create overwrites an existing file. A failed write returns False after the
-        ' stream is closed.
+        ' stream is closed, and the stream is closed even when its flush fails.
         Dim Fs As New IO.FileStream(fileName, IO.FileMode.Create)
         Try
             Fs.Write(pReadByte, 0, pReadByte.Length)
@@ -125,8 +125,11 @@ Public Class USBForm1
             Return False
         Finally
             If Not Fs Is Nothing Then
-                Fs.Flush()
-                Fs.Close()
+                Try
+                    Fs.Flush()
+                Finally
+                    Fs.Close()
+                End Try
             End If
         End Try
         Return True
@@ -159,7 +162,7 @@ Public Class USBForm1
                 ' 1-2 go to index 4 and characters 3-4 go to index 5.
                 Fbuffer((strlenth - 1) / 2 + 4) = Val("&H" & Mid(sa, strlenth, 2))
             Next strlenth
-            Call WriteFile(Fbuffer, Filenamestr)
+            If Not WriteFile(Fbuffer, Filenamestr) Then Return False
 
         Else
             ' An empty string removes any file left from an earlier export, so the controller does
@@ -184,7 +187,7 @@ Public Class USBForm1
                 For strlenth = 1 To Len(sa) Step 2
                     Fbuffer((strlenth - 1) / 2 + 4) = Val("&H" & Mid(sa, strlenth, 2))
                 Next strlenth
-                Call WriteFile(Fbuffer, Filenamestr)
+                If Not WriteFile(Fbuffer, Filenamestr) Then Return False
             Else
                 If System.IO.File.Exists(Filenamestr) = True Then
                     System.IO.File.Delete(Filenamestr)
@@ -205,7 +208,7 @@ Public Class USBForm1
                 For strlenth = 1 To Len(sa) Step 2
                     Fbuffer((strlenth - 1) / 2 + 4) = Val("&H" & Mid(sa, strlenth, 2))
                 Next strlenth
-                Call WriteFile(Fbuffer, Filenamestr)
+                If Not WriteFile(Fbuffer, Filenamestr) Then Return False
             Else
                 If System.IO.File.Exists(Filenamestr) = True Then
                     System.IO.File.Delete(Filenamestr)
@@ -226,7 +229,7 @@ Public Class USBForm1
                 For strlenth = 1 To Len(sa) Step 2
                     Fbuffer((strlenth - 1) / 2 + 4) = Val("&H" & Mid(sa, strlenth, 2))
                 Next strlenth
-                Call WriteFile(Fbuffer, Filenamestr)
+                If Not WriteFile(Fbuffer, Filenamestr) Then Return False
             Else
                 If System.IO.File.Exists(Filenamestr) = True Then
                     System.IO.File.Delete(Filenamestr)
@@ -256,7 +259,7 @@ Public Class USBForm1
                     ' Only this branch creates the folder and writes the files itself. The other
                     ' branch passes Path to U_Save_JMDATA_ID_All.
                     Call System.IO.Directory.CreateDirectory(Path & "_@LCYLED")
-                    Call WriteFiletoUSB(Path & "_@LCYLED\", Timers)
+                    If Not WriteFiletoUSB(Path & "_@LCYLED\", Timers) Then GoTo local_Err
                     Label1.Text = GetINI("Upantext", "Upantext10", LanguageFile) ' "LED信息写入成功"
                     Label1.ForeColor = Color.GreenYellow
                 Else
@@ -298,7 +301,8 @@ local_Err:
             If CheckBox1.Checked Then
                 ' Seconds since midnight plus the lead time. At 23:59:55 with a lead of 10,
                 ' Timer_Int is 86405, which gives second 5, minute 0 and hour 0 once the hour is
-                ' taken mod 24.
+                ' taken mod 24, and the date fields come from Today.AddSeconds(Timer_Int), the
+                ' next day.
                 Timer_Int = Hour(Now) * 3600 + Minute(Now) * 60 + Second(Now)
 
                 ' Also keeps the lead time within 255 seconds.
@@ -329,22 +333,14 @@ local_Err:
                     c1c = Hex(Val(c1c))
                 End If
                 Timers = Timers & c1c
-                c1c = CStr(DateAndTime.Day(Now))
+                c1c = CStr(DateAndTime.Day(Today.AddSeconds(Timer_Int)))
                 If Val(c1c) < 16 Then
                     c1c = "0" & Hex(Val(c1c))
                 Else
                     c1c = Hex(Val(c1c))
                 End If
                 Timers = Timers & c1c
-                c1c = CStr(Month(Now))
-                If Val(c1c) < 16 Then
-                    c1c = "0" & Hex(Val(c1c))
-                Else
-                    c1c = Hex(Val(c1c))
-                End If
-                Timers = Timers & c1c
-
-                c1c = CStr(Weekday(Now, FirstDayOfWeek.Sunday))  ' 表示一周的第几天
+                c1c = CStr(Month(Today.AddSeconds(Timer_Int)))
                 If Val(c1c) < 16 Then
                     c1c = "0" & Hex(Val(c1c))
                 Else
@@ -352,7 +348,15 @@ local_Err:
                 End If
                 Timers = Timers & c1c
 
-                c1c = CStr(Year(Now))
+                c1c = CStr(Weekday(Today.AddSeconds(Timer_Int), FirstDayOfWeek.Sunday))  ' 表示一周的第几天
+                If Val(c1c) < 16 Then
+                    c1c = "0" & Hex(Val(c1c))
+                Else
+                    c1c = Hex(Val(c1c))
+                End If
+                Timers = Timers & c1c
+
+                c1c = CStr(Year(Today.AddSeconds(Timer_Int)))
                 c1c = Strings.Right(c1c, 2) ' 表示年份的后两位
                 If Val(c1c) < 16 Then
                     c1c = "0" & Hex(Val(c1c))

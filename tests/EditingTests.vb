@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Linq
 Imports BRANENEX.Module1
 
 <Collection("Program")>
@@ -74,6 +75,38 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub AreaLayout_ChangesAProgramOnlyWhenConfirmed()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        Ui.Run(Sub()
+                   StandardMode(F)
+                   Dim Halves As Panel = NewProgram(F, "Ra2")
+                   Dim Saved As String = Data(Halves)
+                   Dim Rows As Panel = NewProgram(F, "Ra8")
+                   ' A loaded layout, then Cancel.
+                   Handler(F, "FQB_Click", Halves.Controls.OfType(Of Button)().First())
+                   Forms.FXForm.Button3.PerformClick()
+                   Assert.Equal(Saved, Data(Halves))
+                   Assert.True(F.Enabled)
+                   ' A loaded layout 8: its second area, 8 high, loads below the first area's minimum of 16.
+                   Handler(F, "FQB_Click", Rows.Controls.OfType(Of Button)().First())
+                   Forms.FXForm.Radi2.Checked = True
+                   Forms.FXForm.Button3.PerformClick()
+                   ' Back to step 1 for layout 8: step 2 loads its first area, whose height is fixed;
+                   ' the close box then adds nothing.
+                   F.NewJM2.PerformClick()
+                   Forms.FXForm.Ra2.PerformClick()
+                   Forms.FXForm.Button2.PerformClick()
+                   Forms.FXForm.Button1.PerformClick()
+                   Forms.FXForm.Ra8.PerformClick()
+                   Forms.FXForm.Button2.PerformClick()
+                   Assert.False(Forms.FXForm.TraY.Enabled)
+                   Forms.FXForm.Close()
+                   Assert.Equal(2, F.FPanel1.Controls.Count)
+                   Assert.True(F.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TimeAndDateAreas_WriteTheirRecordsAndCanBeDeleted()
         Dim F As BRANENEX.MainForm = Ui.Main()
         Ui.Run(Sub()
@@ -141,6 +174,7 @@ Public Class EditingTests
                    StandardMode(F)
                    Dim Import As BRANENEX.JBForm1 = Forms.JBForm1
                    F.Ri1.Text = Import.TXT_NEW_ALLJM(Source, False)
+                   Assert.Equal("2", Find_Chr_Datas(F.Ri1.Text, "[LED_JM_Longs]"))
                    F.Win_ini(True)
                    Assert.Equal(2, F.FPanel1.Controls.Count)
                    Dim Rich As New RichTextBox With {.Rtf = Find_Chr_Datas(Record(F.FPanel1.Controls(1), 1), "[TXTDATA]")}
@@ -153,6 +187,14 @@ Public Class EditingTests
                    Assert.Equal(2, F.FPanel1.Controls.Count)
                    Rich.Rtf = Find_Chr_Datas(Record(F.FPanel1.Controls(0), 1), "[TXTDATA]")
                    Assert.Equal("abcdefgh", Rich.Text.TrimEnd())
+                   ' Two rows: chunks of four make the segments 1 "abcd/efgh" and 2 "ij".
+                   Import.CheckBox1.Checked = True
+                   Import.NU1.Value = 2
+                   Dim TwoRows As String = Import.Read_File_P(Source)
+                   Import.CheckBox1.Checked = False
+                   Assert.Equal("2", Find_Chr_Datas(TwoRows, "[LED_JM_Longs]"))
+                   Rich.Rtf = Find_Chr_Datas(Find_Chr_Datas(Find_Chr_Datas(TwoRows, "[JM-NEW2]"), "[FQ001]"), "[TXTDATA]")
+                   Assert.Equal("ij", Rich.Text.TrimEnd())
 
                    F.Ri1.Text = Import.TXT_NEW_ALLJM(Path.ChangeExtension(Source, ".doc"), False)
                    F.Win_ini(True)

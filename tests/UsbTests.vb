@@ -32,4 +32,20 @@ Public Class UsbTests
                    Assert.Equal(BRANENEX.SendDataModule.Seng_FQlbDATA, BitConverter.ToString(Written, 4).Replace("-", ""))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub UsbExport_ReportsAFileThatCouldNotBeWritten()
+        Dim F As BRANENEX.MainForm = Ui.Main()
+        ' A full stick: the clock file leads to /dev/full, where every write fails.
+        Dim Stick As String = Path.Combine(Path.GetTempPath(), "usb-full") & "/"
+        If Directory.Exists(Stick) Then Directory.Delete(Stick, True)
+        Directory.CreateDirectory(Stick)
+        Dim Link As Process = Process.Start("ln", "-s /dev/full " & Stick & "_@L000.lcy")
+        Link.WaitForExit()
+        Assert.Equal(0, Link.ExitCode)
+        Ui.Run(Sub()
+                   Assert.False(Forms.USBForm1.WriteFiletoUSB(Stick, New String("0"c, 10000)))
+                   Forms.USBForm1.Dispose()
+               End Sub)
+    End Sub
 End Class
