@@ -176,17 +176,16 @@ errdo:
         Next
         '字符串相加VB中可用&，也可用+，如果用+在VB中要确定是哪种类型相加
         '如字符串是string格式则相加用+或&都可以，如文本框是VARIANT则只能用&
-        If Module1.strDataS.Length = COM_Longs Then
+        If Module1.strDataS.Length >= COM_Longs Then
             ' DataReceived runs off the UI thread, so the reply is handled on the form thread.
-            ' Dispatch happens only when the collected hex text is exactly COM_Longs characters
-            ' long.
+            ' Dispatch happens once the collected hex text is at least COM_Longs characters long.
             Me.BeginInvoke(New EventHandler(AddressOf ONMLoadA), SerialPort1.BytesToRead, EventArgs.Empty)
         End If
     End Sub
     Public Sub ONMLoadA(ByVal sender As Object, ByVal e As System.EventArgs)
         ' A reply is 4C 43 59 followed by a status byte: CC means success, 01 means checksum error
         ' and 03 means unknown command.
-        If Module1.strDataS.Length = 10 Then
+        If Module1.strDataS.Length >= 10 Then
             If Mid(Module1.strDataS, 1, 2) = "4C" And Mid(Module1.strDataS, 3, 2) = "43" And Mid(Module1.strDataS, 5, 2) = "59" Then
                 Timer1.Enabled = False
                 If Mid(Module1.strDataS, 7, 2) = "CC" Then '发送成功
@@ -293,11 +292,12 @@ errdo:
 
 
                 ElseIf Mid(Module1.strDataS, 7, 2) = "01" Then '发送失败
+                    ' A failed sign goes on as a timeout does: the next sign, or the end of the send.
+                    Timer1_Tick(Timer1, EventArgs.Empty)
                     ZktextTool.Text = "状态:发送失败校验和错误...Err..."
-                    If SerialPort1.IsOpen Then SerialPort1.Close()
                 ElseIf Mid(Module1.strDataS, 7, 2) = "03" Then
+                    Timer1_Tick(Timer1, EventArgs.Empty)
                     ZktextTool.Text = "状态:发送失败指令不存在...Err..."
-                    If SerialPort1.IsOpen Then SerialPort1.Close()
 
                 End If
             End If
@@ -541,9 +541,8 @@ ErrorA:
             Send_All_ID = Send_All_ID + 1
             TrV1.Nodes(Send_All_ID - 1).SelectedImageIndex = 0
             TrV1.Nodes(Send_All_ID - 1).ImageIndex = 1
-            ' Timer3 is re-armed as soon as the frame is sent, so the next sign is addressed on
-            ' its next tick. On a C4 success, ONMLoadA also enables Timer3.
-            Timer3.Enabled = True
+            ' The next sign is addressed once this one answers (ONMLoadA enables Timer3 on a C4
+            ' success) or its reply times out (Timer1_Tick enables Timer3).
             ZktextTool.Text = "状态:正在发送 (" & Send_LED_Now_ID & "号屏数据)"
         Else
             TrV1.SelectedNode = TrV1.Nodes(TrV1.Nodes.Count - 1)

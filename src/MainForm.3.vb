@@ -103,9 +103,9 @@ errexit:
             ' keeps two characters.
             strDataS = strDataS & IIf(mRecvByte(ixy) > 15, Hex(mRecvByte(ixy)), "0" & Hex(mRecvByte(ixy)))
         Next ixy
-        ' Parsing happens only when exactly 40 hex characters (20 bytes) have built up.
+        ' Parsing happens once at least 40 hex characters (20 bytes) have built up.
         ' BeginInvoke moves it to the UI thread, because this event runs on a serial-port thread.
-        If strDataS.Length = 40 Then
+        If strDataS.Length >= 40 Then
             Me.BeginInvoke(New System.EventHandler(AddressOf ONMLoadB), _
             New Object() {ComSP1.BytesToRead, EventArgs.Empty})
 
@@ -116,7 +116,7 @@ Errexit:
         Dim Ver11 As Integer
         Dim LEDVHAO, Ver1 As String
         Dim X_XS, Y_XS As Short
-        If strDataS.Length = 40 Then
+        If strDataS.Length >= 40 Then
             ' The reply must start with the bytes 4C 43 59. Mid is 1-based, so hex position 23 is
             ' byte 11.
             If Mid(strDataS, 1, 6) = "4C4359" Then
@@ -135,7 +135,7 @@ Errexit:
                     ZktextTool.Text = GetINI("COMtext", "COM_Text7", LanguageFile) & "(" & GetINI("COMtext", "COM_Text8", LanguageFile) & Ver1 & ")"
                 End If
             End If
-            ' Every 40-character reply is discarded after the check, whether or not it matched.
+            ' Every reply is discarded after the check, whether or not it matched.
             strDataS = ""
         End If
     End Sub

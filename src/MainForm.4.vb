@@ -211,7 +211,6 @@ Partial Public Class MainForm
         AddHandler MYpanes.Click, AddressOf Pane_Click
         AddHandler MYpanes.MouseUp, AddressOf Pane_MouseUp
         FPanel1.Controls.Add(MYpanes)
-        FPanel1.ScrollControlIntoView(MYpanes)
         MYpanes.Show()
         If ini = True Then
             NEW_Panel = MYpanes

@@ -10,7 +10,8 @@ Partial Public Class MainForm
         Dim CD, fst, Fs As String
 
         N = FPanel1.Controls.Count
-        If N >= 200 Then
+        ' The same limit as a new program: 999 in JYMS mode, 100 otherwise.
+        If N >= IIf(Softwold_Type = "JYMS", 999, 100) Then
             MessageBox.Show(Me, GetINI("Botext", "TIPSTEXT9", LanguageFile), GetINI("Botext", "TIPS1", LanguageFile), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -145,8 +146,6 @@ Partial Public Class MainForm
         Else
             J = 100
         End If
-        ' Pasting is checked against a fixed 200 instead of this limit, which depends on the
-        ' edition.
         If I >= J Then
             MessageBox.Show(Me, GetINI("Botext", "TIPSTEXT9", LanguageFile), GetINI("Botext", "TIPS1", LanguageFile), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub

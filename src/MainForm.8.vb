@@ -57,14 +57,15 @@ Partial Public Class MainForm
                     One_FQ_LBTXT = ""
                     Pic_LBTXT = ""
                     SWF_Path = ""
-                    FQ_TWDATA = ""
                     FQ_Image_Cou = 0
-                    FQ_Path = ""
-                    Tian_No_TW = False
 
                     For JMM = 0 To LED_FQ_NuB - 1
                         Look_Dmt_ture = False
                         Look_No_Null = False
+                        ' Each area starts with no data, frame data or blank-text flag of its own.
+                        FQ_TWDATA = ""
+                        FQ_Path = ""
+                        Tian_No_TW = False
 
                         FQ_Src_File = Find_Chr_Datas(FQ_Pic_FileName, "[FQ00" & JMM + 1 & "]")
                         If FQ_Src_File <> "" Then
@@ -338,7 +339,7 @@ Partial Public Class MainForm
         Dim One_Proc As Process
         For Each One_Proc In Same_Procs
             If Not One_Proc.Id = Current_Proc.Id Then
-                If System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\") = Current_Proc.MainModule.FileName Then
+                If System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\") = One_Proc.MainModule.FileName Then
                     Return True
                 End If
             End If

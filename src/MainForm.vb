@@ -16,7 +16,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Returns the system default locale identifier.
     ''' </summary>
-    Private Declare Function GetSystemDefaultLCID Lib "kernel32" () As Long
+    Private Declare Function GetSystemDefaultLCID Lib "kernel32" () As Integer
 
     Private KEY_Pli_Two As Short = 0
     Private Font_Str As String()
@@ -53,7 +53,7 @@ Partial Public Class MainForm
     ''' Binds to the ANSI entry point through the Alias. pvParam is ByRef so that "get" actions can
     ''' write their result back into the caller's variable.
     ''' </summary>
-    Public Declare Function SystemParametersInfo Lib "user32.dll" Alias "SystemParametersInfoA" (ByVal uiAction As Long, ByVal uiParam As Long, ByRef pvParam As Long, ByVal fWinIni As Long) As Boolean
+    Public Declare Function SystemParametersInfo Lib "user32.dll" Alias "SystemParametersInfoA" (ByVal uiAction As Integer, ByVal uiParam As Integer, ByRef pvParam As Integer, ByVal fWinIni As Integer) As Boolean
 
     'Windows 窗体设计器所必需的
     Private components As System.ComponentModel.IContainer

@@ -32,6 +32,12 @@ Public Class SerialTests
                    Assert.Equal(5, F.TrV1.Nodes(1).ImageIndex)
                    Assert.Equal(1, F.TrV1.Nodes(2).ImageIndex)
                    Assert.Contains("online:2,offline:1", F.ZktextTool.Text)
+                   ' A version reply with one more byte behind it is still read, and the buffer emptied.
+                   LED_COM_Ture_Ci = 0
+                   strDataS = "4C4359" & New String("0"c, 16) & "0040" & "10" & New String("0"c, 12) & "00"
+                   F.ONMLoadB(Nothing, EventArgs.Empty)
+                   Assert.Equal(1, LED_COM_Ture_Ci)
+                   Assert.Equal("", strDataS)
                End Sub)
     End Sub
 
@@ -86,6 +92,10 @@ Public Class SerialTests
     Public Sub FrameWithBadChecksum_IsReportedAsChecksumError()
         Dim F As BRANENEX.MainForm = Ui.Main()
         Ui.Run(Sub()
+                   ' As a send to the selected LED leaves it: window disabled, port open.
+                   F.Enabled = False
+                   Send_All_ID_Ture = False
+                   GetType(BRANENEX.MainForm).GetField("LED_COM_Char", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F, "")
                    F.SerialPort1.PortName = Port
                    F.SerialPort1.Open()
                    strDataS = ""
@@ -95,5 +105,6 @@ Public Class SerialTests
                End Sub)
         Assert.True(Ui.WaitFor(Function() F.ZktextTool.Text = "状态:发送失败校验和错误...Err..."), Status(F))
         Assert.Contains("address 1: checksum error", Board())
+        Assert.True(Ui.Run(Function() F.Enabled And Not F.SerialPort1.IsOpen))
     End Sub
 End Class
