@@ -136,6 +136,7 @@ Module GetUinfo
                 End If
             End If
         Next
+        regRootKey?.Close()
         Getustring = getCount
     End Function
 End Module

@@ -1264,8 +1264,10 @@ L0:         '复位进度条'
                 Dim bm As New Bitmap(bg1, CInt(bg1.Width * 1), CInt(bg1.Height * 1))
                 ' Each frame is stretched to FXX by FYY without keeping its aspect ratio.
                 g1.DrawImage(bm, XX1, YY1, FXX, FYY)
+                bm.Dispose()
                 If BG Then Gif_data = Gif_data & JM_Pli_FlashData(ima1, False) Else Gif_data = Gif_data & JM_Pli_Data(ima1)
             Next
+            bg1.Dispose()
         End If
     End Function
 

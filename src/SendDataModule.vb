@@ -17,7 +17,7 @@ Module SendDataModule
     ''' Pads the hex of value with leading zeros to To2 digits. Mod binds before minus, and Str1 is
     ''' shorter than To2 here, so A is To2 minus its length: 10 with To2 = 4 gives "A", then "000A".
     ''' String arguments such as Mid(JMDATA, 2, 2) are converted to Int16 first, so "12" becomes
-    ''' "0C".
+    ''' "0C". A longer hex keeps its low To2 digits: 300 with To2 = 2 gives "2C".
     ''' </summary>
     Public Function IntToHex4or2(ByVal value As Int16, ByVal To2 As Int16) As String '16进制转换函数
         Dim Str1 As String
@@ -26,7 +26,7 @@ Module SendDataModule
         Dim A As Int16
         Str1 = Hex(value)
         If Str1.Length >= To2 Then
-            IntToHex4or2 = Mid(Str1, 1, To2)
+            IntToHex4or2 = Strings.Right(Str1, To2)
         Else
             A = To2 - Str1.Length Mod To2
             NewStr = ""
@@ -287,6 +287,7 @@ Module SendDataModule
         End If
         value += "FFFFFF" '结束符
         COM_TxT_Datas = value
+        TXTDATA.Dispose()
     End Function
 
     ''' <summary>
@@ -399,6 +400,8 @@ Module SendDataModule
                 MainForm.ZktextTool.Text = GetINI("COMtext", "COM_Text20", LanguageFile) & " (" & GetINI("COMtext", "COM_Text21", LanguageFile) & ":" & WC & "," & GetINI("COMtext", "COM_Text22", LanguageFile) & ":" & CShort(FindNub - WC) & ")" '其中在线个数
             Catch ex As Exception
                 MainForm.ZktextTool.Text = ex.Message
+                If MainForm.ComSP1.IsOpen Then MainForm.ComSP1.Close()
+                MainForm.Jindu1.Visible = False
             End Try
         Else
             MainForm.ZktextTool.Text = GetINI("COMtext", "COM_Text15", LanguageFile)
@@ -538,6 +541,7 @@ Module SendDataModule
             Else
                 value = ""
             End If
+            TXTDATA.Dispose()
         Else '特殊内编的数据
             ZkData = Find_Chr_Datas(JMDATA, "[Tim-Data]")
             If ZkData <> "" Then
@@ -905,6 +909,7 @@ Module SendDataModule
         End If
         value += "FFFFFF" '结束符
         COM_ZK_Datas = value
+        TXTDATA.Dispose()
     End Function
 
     ''' <summary>
