@@ -85,13 +85,11 @@ Module Module1
     ''' </summary>
     Public Function GetINI(ByVal Section As String, ByVal AppName As String _
    , ByVal FileName As String) As String
-        Dim tmp As New Class1
-        Return tmp.INIRead(FileName, Section, AppName)
+        Return New IniFile().INIRead(FileName, Section, AppName)
     End Function
 
     Public Function WriteINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As Long
-        Dim tmp As New Class1
-        tmp.INIWrite(FileName, Section, AppName, lpDefault)
+        Call New IniFile().INIWrite(FileName, Section, AppName, lpDefault)
     End Function
 
     ''' <summary>

@@ -5,7 +5,7 @@ Imports System.Text
 ''' Reads and writes keys of INI files for GetINI and WriteINI. Files are read as UTF-8 (or as the
 ''' encoding their byte order mark names) and written as UTF-8.
 ''' </summary>
-Public Class Class1
+Public Class IniFile
     ''' <summary>
     ''' Returns the trimmed value of Key in [Section]; "" when the file, section or key is missing.
     ''' Section and key names are matched without regard to case.
