@@ -66,7 +66,7 @@ Public Class FXForm
     ''' The width is fixed at 718 and the dialog is centred across MainForm. With MainForm at Left
     ''' 100 and Width 1000, Left becomes 241.
     ''' </summary>
-    Private Sub FXForm1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FXForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Width = 420 + 298
         Me.Top = MainForm.Top + 40
         Me.Left = MainForm.Left + ((MainForm.Width) - Me.Width) / 2

@@ -447,7 +447,7 @@ Partial Public Class MainForm
         Type1_Text()
     End Function
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBEZ1.Click
+    Private Sub TBEZ1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBEZ1.Click
         If P485.Visible Then
             JM_Save()
             JY_mode_ini()
@@ -455,7 +455,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBFZ1.Click
+    Private Sub TBFZ1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBFZ1.Click
         If P485.Visible = False Then
             JM_Save()
             Softwold_Type = "FZMS"

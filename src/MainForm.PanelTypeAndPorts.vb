@@ -79,12 +79,12 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBPCL1.Click
+    Private Sub TBPCL1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBPCL1.Click
         ShowForm(TXTPCLForm1, 0, Me)
         Me.Enabled = False
     End Sub
 
-    Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         ' Any error, including a failed WMI query or a name without both brackets, ends the search
         ' silently with no message.
         On Error GoTo Err1

@@ -10,7 +10,7 @@ Imports System.Management
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region "Form1Datas"
+#Region "MainFormDatas"
     ''' <summary>
     ''' Builds one program row and appends it to FPanel1; the return value is always 0. When ini is
     ''' True the new row also becomes the selected row (NEW_Panel).
@@ -234,7 +234,7 @@ Partial Public Class MainForm
         End If
     End Function
 #End Region
-#Region "Form1Functions"
+#Region "MainFormFunctions"
 
     ''' <summary>
     ''' Returns the previous row's border to normal before another row is selected, so call it

@@ -137,7 +137,7 @@ Partial Public Class MainForm
 #End Region
 
 #Region "新建节目选择属性"
-    Private Sub AddB1_Click(sender As Object, e As EventArgs) Handles NewJM2.Click, NewJM1.Click
+    Private Sub NewJM1_Click(sender As Object, e As EventArgs) Handles NewJM2.Click, NewJM1.Click
         Dim I As Short
         Dim J As Short
         I = FPanel1.Controls.Count
@@ -164,7 +164,7 @@ Partial Public Class MainForm
 #End Region
 
 #Region "删除节目"
-    Private Sub DelB1_Click(sender As Object, e As EventArgs) Handles DELJM2.Click, DELJM1.Click
+    Private Sub DELJM1_Click(sender As Object, e As EventArgs) Handles DELJM2.Click, DELJM1.Click
         ' The name "LCY" marks that no program is selected.
         If NEW_Panel.Name <> "LCY" Then
             If (MessageBox.Show(Me, GetINI("Botext", "TIPSTEXT1", LanguageFile), GetINI("Botext", "TIPS1", LanguageFile), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes) Then

@@ -363,7 +363,7 @@ Errexit:
         End
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The flag stays False until loading is complete.
         Form_ini_ture = False
         Me.Text = "MediaLED " & BanBengV

@@ -330,7 +330,7 @@ Public Class TDTForm1
     ''' Runs for OK, Cancel and the window close box alike, so the main form is always enabled
     ''' again.
     ''' </summary>
-    Private Sub TWDForm1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub TDTForm1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         MainForm.Enabled = True
         MainForm.FPanel1.Focus()
