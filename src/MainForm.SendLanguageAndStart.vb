@@ -247,11 +247,9 @@ Errexit:
     End Function
     Private Sub LTOOLS0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LTOOLS0.Click
 
-        Dim str1 As String
-        str1 = GetOsType()
         ' Clicking the item that is already checked does nothing.
         If LTOOLS0.Checked = False Then
-            LanguageFile = My.Application.Info.DirectoryPath & "\Language\" & str1 & ".ini"
+            LanguageFile = My.Application.Info.DirectoryPath & "\Language\" & GetOsType() & ".ini"
             ' The fallback order is the chosen file, then English.ini. If neither exists, the
             ' process ends.
             If Dir(LanguageFile) = "" Then

@@ -1211,25 +1211,24 @@ L0:         '复位进度条'
         Gif_BGdata = ""
         Dim XX1 As Int16 = 0
         Dim YY1 As Int16 = 0
-        Dim DEnea As Image = Ima
 
         Dim objDimesion As System.Drawing.Imaging.FrameDimension
-        Dim gids() As Guid = DEnea.FrameDimensionsList
+        Dim gids() As Guid = Ima.FrameDimensionsList
         objDimesion = New System.Drawing.Imaging.FrameDimension(gids(0))
-        Dim iCount As Integer = DEnea.GetFrameCount(objDimesion)
+        Dim iCount As Integer = Ima.GetFrameCount(objDimesion)
 
         For i As Integer = 0 To iCount - 1
             g1.Clear(Color.Black)
             ' Selecting a frame changes what the same image object shows, so each frame must be
             ' encoded before the next is selected.
-            DEnea.SelectActiveFrame(objDimesion, i)
+            Ima.SelectActiveFrame(objDimesion, i)
             ' When FYY differs from LED_Y, the frame is encoded at its own size minus a 2 pixel
             ' border, and FXX and FYY are ignored.
             If FYY <> LED_Y Then
-                Gif_BGdata = Gif_BGdata & JM_Pli_FlashData(DEnea, True)
+                Gif_BGdata = Gif_BGdata & JM_Pli_FlashData(Ima, True)
             Else
                 ' Copies the active frame into a standalone bitmap.
-                Dim bm As New Bitmap(DEnea, CInt(DEnea.Width * 1), CInt(DEnea.Height * 1))
+                Dim bm As New Bitmap(Ima, Ima.Width, Ima.Height)
                 g1.DrawImage(bm, XX1, YY1, FXX, FYY)
                 Gif_BGdata = Gif_BGdata & JM_Pli_FlashData(ima1, False)
             End If
@@ -1259,7 +1258,7 @@ L0:         '复位进度条'
             For i As Integer = 0 To iCount - 1
                 g1.Clear(Color.Black)
                 bg1.SelectActiveFrame(objDimesion, i)
-                Dim bm As New Bitmap(bg1, CInt(bg1.Width * 1), CInt(bg1.Height * 1))
+                Dim bm As New Bitmap(bg1, bg1.Width, bg1.Height)
                 ' Each frame is stretched to FXX by FYY without keeping its aspect ratio.
                 g1.DrawImage(bm, XX1, YY1, FXX, FYY)
                 bm.Dispose()
