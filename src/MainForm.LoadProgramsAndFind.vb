@@ -14,28 +14,28 @@ Partial Public Class MainForm
         ' reads 0 and no program loads, but FPanel1 is still cleared.
         If Find_Chr_Datas(TXT_Char, "[logo=LCY]") <> "www.vendor.example" Then TXT_Char = ""
         FPanel1.Controls.Clear()
-        For Ian As Short = 1 To Val(Find_Chr_Datas(TXT_Char, "[LED_JM_Longs]"))
-            Dim Lados As String = Find_Chr_Datas(TXT_Char, Chr(91) + "JM-NEW" + Ian.ToString + Chr(93))
-            If Lados <> "" Then
+        For JM_Nub As Short = 1 To Val(Find_Chr_Datas(TXT_Char, "[LED_JM_Longs]"))
+            Dim JM_Char As String = Find_Chr_Datas(TXT_Char, Chr(91) + "JM-NEW" + JM_Nub.ToString + Chr(93))
+            If JM_Char <> "" Then
 
                 ' In the program header, character 1 is the area count, characters 2-3 the area
                 ' type and character 4 the send flag.
-                LED_FQ_NuB = Val(Mid(Lados, 1, 1))
-                LED_FQ_Type = Val(Mid(Lados, 2, 2))
+                LED_FQ_NuB = Val(Mid(JM_Char, 1, 1))
+                LED_FQ_Type = Val(Mid(JM_Char, 2, 2))
                 For A As Short = 0 To LED_FQ_NuB - 1
                     ' A missing size or position tag reads as 0 through Val.
-                    LED_FQ_Size(A) = New Size(Val(Find_Chr_Datas(Lados, "[FQSX" + (A + 1).ToString + "]")), Val(Find_Chr_Datas(Lados, "[FQSY" + (A + 1).ToString + "]")))
-                    LED_FQ_WZ(A) = New Point(Val(Find_Chr_Datas(Lados, "[FQLX" + (A + 1).ToString + "]")), Val(Find_Chr_Datas(Lados, "[FQLY" + (A + 1).ToString + "]")))
+                    LED_FQ_Size(A) = New Size(Val(Find_Chr_Datas(JM_Char, "[FQSX" + (A + 1).ToString + "]")), Val(Find_Chr_Datas(JM_Char, "[FQSY" + (A + 1).ToString + "]")))
+                    LED_FQ_WZ(A) = New Point(Val(Find_Chr_Datas(JM_Char, "[FQLX" + (A + 1).ToString + "]")), Val(Find_Chr_Datas(JM_Char, "[FQLY" + (A + 1).ToString + "]")))
                 Next
                 ' The lookups below go through NEW_Panel, so it must refer to the panel this call
                 ' adds.
                 ADD_JM(True, False)
-                NEW_Panel.Controls.Item(Chr(74) + Chr(77) + Chr(82) + Chr(84) + Chr(70)).Text = Lados '设置节目全部数据
+                NEW_Panel.Controls.Item(Chr(74) + Chr(77) + Chr(82) + Chr(84) + Chr(70)).Text = JM_Char '设置节目全部数据
                 Dim Send_True_Check As CheckBox = NEW_Panel.Controls.Item(Chr(83) + Chr(101) + Chr(110) + Chr(100) + Chr(84) + Chr(117) + Chr(114) + Chr(101))
-                If Val(Mid(Lados, 4, 1)) = 1 Then Send_True_Check.Checked = True Else Send_True_Check.Checked = False
+                If Val(Mid(JM_Char, 4, 1)) = 1 Then Send_True_Check.Checked = True Else Send_True_Check.Checked = False
                 For A As Short = 0 To LED_FQ_NuB - 1
                     ' The tag is "[FQ00" plus the 1-based area number, so area 3 is "[FQ003]".
-                    Loead_Char = Find_Chr_Datas(Lados, "[FQ00" + (A + 1).ToString + Chr(93))
+                    Loead_Char = Find_Chr_Datas(JM_Char, "[FQ00" + (A + 1).ToString + Chr(93))
                     If Loead_Char <> "" Then
                         Dim Pli_Control As PictureBox = NEW_Panel.Controls.Item(Chr(80) + Chr(108) + Chr(105) + (A + 1).ToString)
                         Dim Pli_w As Short = LED_FQ_Size(A).Width

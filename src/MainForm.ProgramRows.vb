@@ -201,11 +201,11 @@ Partial Public Class MainForm
 
         ' This hidden box holds the row's data text. Other handlers find it by the name "JMRTF",
         ' so the name must not change.
-        Dim AhscRichText As RichTextBox = New RichTextBox With _
+        Dim JMRTF As New RichTextBox With _
             {.Name = "JMRTF", .Visible = False, .Size = New Size(300, 60), .Location = New Point(400, 10)}
 
 
-        MYpanes.Controls.Add(AhscRichText)
+        MYpanes.Controls.Add(JMRTF)
         MYpanes.Location = New Point(10, LED_Y + 40 + 10)
         MYpanes.Name = "JM"
         AddHandler MYpanes.Click, AddressOf Pane_Click
@@ -219,7 +219,7 @@ Partial Public Class MainForm
 
         ' The data text is filled only after the row is on screen. It starts with the area count,
         ' the 4th character is the send flag, and each area's settings sit under a "[FQ00n]" tag.
-        AhscRichText.Text = ADD_Save_Data()
+        JMRTF.Text = ADD_Save_Data()
         ' None1 acts as the "no area selected" marker. Any selected area is cleared so the new row
         ' starts with none.
         If NOW_Pli.Name <> "None1" Then

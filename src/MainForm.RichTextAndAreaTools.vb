@@ -6,7 +6,7 @@ Partial Public Class MainForm
 
     '-------------------文字设置编辑窗口初始参数----------------
     Public Function TW_RTF_ini() As Short
-        Dim Cslrg As String
+        Dim FQ_Char As String
         Dim rtfst As String
         Dim FW As Short
         Dim FH As Short
@@ -49,49 +49,49 @@ Partial Public Class MainForm
         ' The zone record begins with fixed two-digit fields. Characters 2-3, 4-5, 6-7 and 8-9
         ' hold the list indexes for Acont1, TSS1, TSST1 and TSB1. An index beyond a list's items
         ' throws.
-        Cslrg = Find_Chr_Datas(LED_NEW_RTF_JM.Text, "[FQ00" & LED_FQ_Now_NuB & "]")
+        FQ_Char = Find_Chr_Datas(LED_NEW_RTF_JM.Text, "[FQ00" & LED_FQ_Now_NuB & "]")
 
-        If Cslrg <> "" Then
-            EditForm.Acont1.SelectedIndex = Val(Mid(Cslrg, 2, 2))
-            EditForm.TSS1.SelectedIndex = Val(Mid(Cslrg, 4, 2))
-            EditForm.TSST1.SelectedIndex = Val(Mid(Cslrg, 6, 2))
-            EditForm.TSB1.SelectedIndex = Val(Mid(Cslrg, 8, 2))
+        If FQ_Char <> "" Then
+            EditForm.Acont1.SelectedIndex = Val(Mid(FQ_Char, 2, 2))
+            EditForm.TSS1.SelectedIndex = Val(Mid(FQ_Char, 4, 2))
+            EditForm.TSST1.SelectedIndex = Val(Mid(FQ_Char, 6, 2))
+            EditForm.TSB1.SelectedIndex = Val(Mid(FQ_Char, 8, 2))
             ' A [DMT-RTF] section means the zone holds non-text content, so the dialog falls back
             ' to the default settings.
-            rtfst = Find_Chr_Datas(Cslrg, "[DMT-RTF]")
+            rtfst = Find_Chr_Datas(FQ_Char, "[DMT-RTF]")
             If rtfst = "" Then
-                Cslrg = Find_Chr_Datas(Cslrg, "[TW-RTF]")
-                If Cslrg <> "" Then
+                FQ_Char = Find_Chr_Datas(FQ_Char, "[TW-RTF]")
+                If FQ_Char <> "" Then
                     ' The flags are single digits: 1 bold, 2 italic, 3 underline, 4 alignment, 5
                     ' RadS1, 6 ChSF1. A 0 only leaves these check boxes as they were, except for
                     ' alignment, which is always reset.
-                    If Val(Mid(Cslrg, 1, 1)) = 1 Then EditForm.BTSB1.Checked = True
-                    If Val(Mid(Cslrg, 2, 1)) = 1 Then EditForm.ITSB1.Checked = True
-                    If Val(Mid(Cslrg, 3, 1)) = 1 Then EditForm.UTSB1.Checked = True
+                    If Val(Mid(FQ_Char, 1, 1)) = 1 Then EditForm.BTSB1.Checked = True
+                    If Val(Mid(FQ_Char, 2, 1)) = 1 Then EditForm.ITSB1.Checked = True
+                    If Val(Mid(FQ_Char, 3, 1)) = 1 Then EditForm.UTSB1.Checked = True
 
                     ' Alignment 1 checks the middle button, 2 the right one, and any other value
                     ' clears all three.
-                    If Val(Mid(Cslrg, 4, 1)) = 1 Then
+                    If Val(Mid(FQ_Char, 4, 1)) = 1 Then
                         EditForm.LTSB1.Checked = False : EditForm.MTSB1.Checked = True : EditForm.RTSB1.Checked = False
-                    ElseIf Val(Mid(Cslrg, 4, 1)) = 2 Then
+                    ElseIf Val(Mid(FQ_Char, 4, 1)) = 2 Then
                         EditForm.LTSB1.Checked = False : EditForm.MTSB1.Checked = False : EditForm.RTSB1.Checked = True
                     Else
                         EditForm.LTSB1.Checked = False : EditForm.MTSB1.Checked = False : EditForm.RTSB1.Checked = False
                     End If
 
-                    If Val(Mid(Cslrg, 5, 1)) = 1 Then EditForm.RadS1.Checked = True
-                    If Val(Mid(Cslrg, 6, 1)) = 1 Then EditForm.ChSF1.Checked = True
+                    If Val(Mid(FQ_Char, 5, 1)) = 1 Then EditForm.RadS1.Checked = True
+                    If Val(Mid(FQ_Char, 6, 1)) = 1 Then EditForm.ChSF1.Checked = True
 
                     ' NumericUpDown.Value throws when the stored offset lies outside the control's
                     ' Minimum and Maximum.
-                    EditForm.XPdata1.Value = Val(Find_Chr_Datas(Cslrg, "[RTF_XP]"))
-                    EditForm.YPdata1.Value = Val(Find_Chr_Datas(Cslrg, "[RTF_YP]"))
-                    Call Font_ini(Find_Chr_Datas(Cslrg, "[RFONT]"))
-                    EditForm.FontSize1.Text = Find_Chr_Datas(Cslrg, "[RTF_FSIZE]")
+                    EditForm.XPdata1.Value = Val(Find_Chr_Datas(FQ_Char, "[RTF_XP]"))
+                    EditForm.YPdata1.Value = Val(Find_Chr_Datas(FQ_Char, "[RTF_YP]"))
+                    Call Font_ini(Find_Chr_Datas(FQ_Char, "[RFONT]"))
+                    EditForm.FontSize1.Text = Find_Chr_Datas(FQ_Char, "[RTF_FSIZE]")
                     ' Only seven colour images are loaded, so the stored colour index must be
                     ' between 0 and 6.
-                    EditForm.Color1.SelectedIndex = Val(Find_Chr_Datas(Cslrg, "[RTF_FCOLOR]"))
-                    EditForm.RichTextBox1.Rtf = Find_Chr_Datas(Cslrg, "[RTFDATA]")
+                    EditForm.Color1.SelectedIndex = Val(Find_Chr_Datas(FQ_Char, "[RTF_FCOLOR]"))
+                    EditForm.RichTextBox1.Rtf = Find_Chr_Datas(FQ_Char, "[RTFDATA]")
                     EditForm.RichTextBox1.SelectionStart = EditForm.RichTextBox1.TextLength
                 Else
                     ' These defaults appear in three branches and must be kept identical.
