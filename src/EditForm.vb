@@ -123,8 +123,7 @@ Public Class EditForm
     End Function
 
     Public Sub Edit_YL()
-        Dim Im As Bitmap = RTF_YL_NEW(RichTextBox1.Rtf, DQ(), DSH(), PictureBox1.Width - 2, PictureBox1.Height - 2, XPdata1.Value, YPdata1.Value, Frame_Nub())
-        PictureBox1.Image = Im
+        PictureBox1.Image = RTF_YL_NEW(RichTextBox1.Rtf, DQ(), DSH(), PictureBox1.Width - 2, PictureBox1.Height - 2, XPdata1.Value, YPdata1.Value, Frame_Nub())
     End Sub
 
     ''' <summary>

@@ -116,7 +116,7 @@ Module GetUinfo
                             For inti = 0 To UBound(vValues)
                                 ' Zero bytes are skipped so the stored UTF-16 text reads as plain
                                 ' characters.
-                                If vValues(inti) <> 0 Then newitemstring = newitemstring & Chr(CInt(vValues(inti))).ToString
+                                If vValues(inti) <> 0 Then newitemstring = newitemstring & Chr(vValues(inti))
                             Next
                         End If
                     Next
