@@ -335,15 +335,15 @@ L0:
             End If
         Else
 L0:
-            Dim Vd As Font
+            Dim newfont As Font
             If LED_Y = 24 Then
                 EditForm.Font1.Text = "24x24B"
                 EditForm.FontSize1.Text = "18"
-                Vd = New Font("Arial", 18, FontStyle.Bold)
+                newfont = New Font("Arial", 18, FontStyle.Bold)
             Else
                 EditForm.Font1.Text = "16x16"
                 EditForm.FontSize1.Text = "12"
-                Vd = New Font("Arial", 12, FontStyle.Regular)
+                newfont = New Font("Arial", 12, FontStyle.Regular)
             End If
             ' The defaults are action 1, speed 3 (index 2), a 4 second pause, no frame and colour
             ' 1.
@@ -356,7 +356,7 @@ L0:
             ' The text is selected after clearing it, so the font set next becomes the typing
             ' font.
             EditForm.RichTextBox1.SelectAll()
-            EditForm.RichTextBox1.SelectionFont = Vd
+            EditForm.RichTextBox1.SelectionFont = newfont
         End If
 
         EditForm.XPdata1.Value = 0

@@ -6,38 +6,38 @@ Public Class USBForm1
 
     End Sub
     Public Function Form2_ini() As Short
-        Dim chinesecharSize As Font
+        Dim newfont As Font
         Dim Fontsize_1 As Short = 9
         ' Korean language files use 宋体. All others use Arial.
         If InStr(LanguageFile, "Korean") Then
-            chinesecharSize = New Font("宋体", Fontsize_1)
+            newfont = New Font("宋体", Fontsize_1)
         Else
-            chinesecharSize = New Font("Arial", Fontsize_1)
+            newfont = New Font("Arial", Fontsize_1)
         End If
 
         Me.Text = GetINI("Upantext", "Upantext0", LanguageFile)
         GroupBox1.Text = GetINI("Upantext", "Upantext1", LanguageFile) & ":"
-        GroupBox1.Font = chinesecharSize
+        GroupBox1.Font = newfont
 
         GroupBox2.Text = GetINI("Upantext", "Upantext2", LanguageFile)
-        GroupBox2.Font = chinesecharSize
+        GroupBox2.Font = newfont
 
         Label2.Text = GetINI("Upantext", "Upantext3", LanguageFile) & ":"
-        Label2.Font = chinesecharSize
+        Label2.Font = newfont
 
         CheckBox1.Text = GetINI("MENU", "LEDTIMER", LanguageFile)
-        CheckBox1.Font = chinesecharSize
+        CheckBox1.Font = newfont
 
         GroupBox4.Text = GetINI("Upantext", "Upantext4", LanguageFile)
-        GroupBox4.Font = chinesecharSize
+        GroupBox4.Font = newfont
 
         Button1.Text = GetINI("Upantext", "Upantext5", LanguageFile)
-        Button1.Font = chinesecharSize
+        Button1.Font = newfont
 
         Button2.Text = GetINI("Upantext", "Upantext6", LanguageFile)
-        Button2.Font = chinesecharSize
+        Button2.Font = newfont
 
-        Label1.Font = chinesecharSize
+        Label1.Font = newfont
 
     End Function
     Private Sub USBForm1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
