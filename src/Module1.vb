@@ -136,7 +136,7 @@ Module Module1
     ''' its selection offsets.
     ''' </summary>
     Public Function Save_Find_Chr_Datas(ByVal ZDchr As String, ByVal SaveChr As String, ByVal TH_New As Boolean) As String
-        Dim i As Int32, j As Int32, k1 As String
+        Dim i As Int32, j As Int32
         Dim k As Int16
         MainForm.JMRTF1.Text = LED_NEW_RTF_JM.Text
         Save_Find_Chr_Datas = MainForm.JMRTF1.Text
@@ -153,7 +153,6 @@ Module Module1
                 MainForm.JMRTF1.SelectionStart = i + k - 1
                 MainForm.JMRTF1.SelectionLength = j - i - k
             End If
-            k1 = MainForm.JMRTF1.SelectedText
             MainForm.JMRTF1.SelectedText = SaveChr
             Save_Find_Chr_Datas = MainForm.JMRTF1.Text
         Else

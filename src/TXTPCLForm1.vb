@@ -3,8 +3,6 @@ Public Class TXTPCLForm1
     Private Sub Color1_DrawItem(ByVal sender As Object, ByVal die As System.Windows.Forms.DrawItemEventArgs) Handles Color1.DrawItem
         Dim gs As System.Drawing.Graphics = die.Graphics
         Dim rect As System.Drawing.Rectangle
-        Dim imgWidth As Integer
-        Dim imgHeight As Integer
         ' Index is -1 when there is no item to draw, so nothing is painted then.
         If die.Index = -1 Or sender Is Nothing Then Exit Sub
 
@@ -14,10 +12,8 @@ Public Class TXTPCLForm1
         rect.Offset(2, 2)
         ' The image width follows the combo box width, not the item bounds, so resizing Color1
         ' changes every swatch.
-        imgWidth = Color1.Width - 26
-        imgHeight = rect.Height - 3
-        rect.Width = imgWidth
-        rect.Height = imgHeight
+        rect.Width = Color1.Width - 26
+        rect.Height = rect.Height - 3
         gs.DrawImage(Colorim(die.Index), rect)
 
     End Sub
@@ -81,7 +77,6 @@ Public Class TXTPCLForm1
                 RichTextBox1.SelectionStart = JM_Chr_Leng1 + JM_Chr_Leng2 - 1 '开始点
                 RichTextBox1.SelectionLength = ALL_leng - JM_Chr_Leng1 - JM_Chr_Leng2 '选择点
             End If
-            Dim LSC_datas As String = RichTextBox1.SelectedText '取指定位置字符进行运算.
             RichTextBox1.SelectedText = SaveChr
         End If
         Save_Find_Chr_LSDatas = RichTextBox1.Text
